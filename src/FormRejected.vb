@@ -1,0 +1,29 @@
+Imports ScanTX.Zebra
+Public Class FormRejected
+
+    Private Sub FormRejected_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.BringToFront()
+    End Sub
+
+    Public Property ScannerController As clsZebraScanner
+    Public Property Serialnumber As String
+
+
+    Public Sub New()
+        MyBase.New
+        InitializeComponent()
+
+        Me.ScannerController = Me.ScannerController
+        Me.BringToFront()
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Me.Hide()
+    End Sub
+
+    Private Sub FormRejected_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Closing is cancelled so this instance survives and can be shown again.
+        e.Cancel = True
+        Me.Hide()
+    End Sub
+End Class
