@@ -180,7 +180,7 @@ Public Class ClassRFC
             ' Nothing is returned.
             If msapRFC.Exception.ToString <> "" Then
 
-                rep = ExecuteReport.BatchInputFailureReport(msapRFC.Exception.ToString)
+                rep = ExecuteReport.BatchInputFailureReport(msapRFC.Exception.ToString, Nothing)
                 rep.[Value] = XScanValue
                 rep.GuiScriptDynpro = ""
                 rep.GuiScriptProgram = ""

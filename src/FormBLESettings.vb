@@ -124,6 +124,12 @@ Public Class FormBLESettings
         End If
     End Sub
 
+    Private Sub StopWatcher()
+        RemoveHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
+        RemoveHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped
+        BLEReceiver.watcher.Stop()
+    End Sub
+
     Private Sub StartWatcher()
         AddHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
         AddHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped

@@ -271,6 +271,12 @@ Public Class FormBeaconAlter
             RefreshItems()
         End If
     End Sub
+    Private Sub StopWatcher()
+        RemoveHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
+        RemoveHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped
+        BLEReceiver.watcher.Stop()
+    End Sub
+
     Private Sub StartWatcher()
         ' Handlers are attached on every call, so StartWatcher must run once per receiver.
         AddHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived

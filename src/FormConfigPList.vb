@@ -21,7 +21,7 @@ Public Class FormConfigPList
         Dim item As clsConfigParameter
         ' Nothing is passed because there is no existing item to edit; a Nothing result saves
         ' nothing and raises no event.
-        item = newItem.ShowDialog(Nothing)
+        item = newItem.ShowDialog(CType(Nothing, clsConfigParameter))
         If Not IsNothing(item) Then
             XmlObject(Of clsConfigParameter).Save(item)
             RaiseEvent ItemChanged(Me, EventArgs.Empty)

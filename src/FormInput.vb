@@ -1533,6 +1533,12 @@ Public Class FormInput
         End If
     End Function
 
+    Private Sub StopWatcher()
+        RemoveHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
+        RemoveHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped
+        BLEReceiver.watcher.Stop()
+    End Sub
+
     Private Sub StartWatcher()
         AddHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
         AddHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped

@@ -152,7 +152,7 @@ Public Class FormMain
     Private Sub ButtonSelectActivity_Click(sender As Object, e As EventArgs) Handles ButtonSelectActivity.Click
 
         Dim f As New FormActivitySelect
-        f.ShowDialog()
+        f.ShowDialog(New List(Of clsActivity))
 
     End Sub
 

@@ -851,6 +851,12 @@ Public Class FormProcessInput
         End If
     End Function
 
+    Private Sub StopWatcher()
+        RemoveHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
+        RemoveHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped
+        BLEReceiver.watcher.Stop()
+    End Sub
+
     Private Sub StartWatcher()
         ' Routes watcher events to the receiver's own handlers before Start, so no advertisement
         ' arrives unhandled.

@@ -1,4 +1,4 @@
-Imports Sap
+Imports ScanTX.Sap
 
 ''' <summary>
 ''' Lists the stored configurations for add, edit and delete, and raises ItemChanged after each

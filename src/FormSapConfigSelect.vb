@@ -1,4 +1,4 @@
-Imports Sap
+Imports ScanTX.Sap
 
 ''' <summary>
 ''' Modal picker that returns one configuration, or Nothing when cancelled.

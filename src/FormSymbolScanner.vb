@@ -223,7 +223,7 @@ Partial Public Class FormSymbolScanner
         zebraScanner.SubscribeEvents(pEvents)
     End Sub
 
-    Private Sub OnBarcodeScanned(sender As clsZebraScanner, ByRef e As BarcodeEventArgs)
+    Private Sub OnBarcodeScanned(sender As clsZebraScanner, ByRef e As Zebra.BarcodeEventArgs)
         SetTextBoxText(TextBoxBarcodeType, e.DataType)
         SetTextBoxText(txtBarcode, e.DataLabel)
 

@@ -15,7 +15,7 @@ Partial Class Service1
    End Sub
 
    ' The main entry point for the process
-   <MTAThread()>
+   <STAThread()>
    <System.Diagnostics.DebuggerNonUserCode()>
    Shared Sub Main()
       Dim ServicesToRun() As System.ServiceProcess.ServiceBase
@@ -28,7 +28,7 @@ Partial Class Service1
       '
 
          ServicesToRun = New System.ServiceProcess.ServiceBase() {New Service1}
-      If Environment.UserInteractive Then
+      If Environment.UserInteractive OrElse Type.GetType("Mono.Runtime") IsNot Nothing Then
          Dim _Form As New FormTreeView
          _Form.ShowDialog()
       Else

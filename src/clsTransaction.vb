@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
-Imports Sap
+Imports ScanTX.Sap
 
 ''' <summary>
 ''' One configured transaction: scans are tested against faulty and valid patterns, then run as

@@ -824,4 +824,15 @@ Namespace biz.telmedor.srv
             End Get
         End Property
     End Class
+    Public Delegate Sub svcBapiCarPrvdUrlCompletedEventHandler(ByVal sender As Object, ByVal e As svcBapiCarPrvdUrlCompletedEventArgs)
+    Public Delegate Sub svcCustomerCompletedEventHandler(ByVal sender As Object, ByVal e As svcCustomerCompletedEventArgs)
+    Public Delegate Sub svcBapiCarrierListCompletedEventHandler(ByVal sender As Object, ByVal e As svcBapiCarrierListCompletedEventArgs)
+    Public Delegate Sub svcTrackRequestCompletedEventHandler(ByVal sender As Object, ByVal e As svcTrackRequestCompletedEventArgs)
+    Public Delegate Sub svcIdocCompletedEventHandler(ByVal sender As Object, ByVal e As svcIdocCompletedEventArgs)
+    Public Delegate Sub checkLicenseCompletedEventHandler(ByVal sender As Object, ByVal e As checkLicenseCompletedEventArgs)
+    Public Delegate Sub svcBapiCarPrvdNumberRangeCompletedEventHandler(ByVal sender As Object, ByVal e As svcBapiCarPrvdNumberRangeCompletedEventArgs)
+    Public Delegate Sub svcBapiCarPrvdTrksCompletedEventHandler(ByVal sender As Object, ByVal e As svcBapiCarPrvdTrksCompletedEventArgs)
+    Public Delegate Sub svcBapiCarPrvdMetaCompletedEventHandler(ByVal sender As Object, ByVal e As svcBapiCarPrvdMetaCompletedEventArgs)
+    Public Delegate Sub svcIdoc2CompletedEventHandler(ByVal sender As Object, ByVal e As svcIdoc2CompletedEventArgs)
+    Public Delegate Sub svcMultipleTrackRequestsCompletedEventHandler(ByVal sender As Object, ByVal e As svcMultipleTrackRequestsCompletedEventArgs)
 End Namespace

@@ -1,0 +1,72 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs forms of the program on their own STA thread, as Sub Main does, and reaches into them.
+''' </summary>
+Public Module UI
+    ''' <summary>
+    ''' Starts pStart on a new STA thread and waits until a form of type T is open.
+    ''' </summary>
+    Public Function StartAndWaitFor(Of T As Form)(pStart As Action, Optional pTimeoutSeconds As Integer = 30) As T
+        Dim thread As New Thread(Sub() pStart())
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.IsBackground = True
+        thread.Start()
+        Return WaitFor(Of T)(pTimeoutSeconds)
+    End Function
+
+    Public Function WaitFor(Of T As Form)(Optional pTimeoutSeconds As Integer = 30) As T
+        Dim until = DateTime.Now.AddSeconds(pTimeoutSeconds)
+        While DateTime.Now < until
+            Dim found = OpenForms().OfType(Of T)().FirstOrDefault()
+            If found IsNot Nothing AndAlso found.IsHandleCreated AndAlso found.Visible Then Return found
+            Thread.Sleep(100)
+        End While
+        Throw New TimeoutException("No " & GetType(T).Name & " opened.")
+    End Function
+
+    Private Function OpenForms() As List(Of Form)
+        Try
+            Return Application.OpenForms.Cast(Of Form)().ToList()
+        Catch ex As InvalidOperationException
+            Return New List(Of Form)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs pAction on the form's thread and returns its result.
+    ''' </summary>
+    Public Function OnForm(Of TResult)(pForm As Form, pAction As Func(Of TResult)) As TResult
+        Return DirectCast(pForm.Invoke(pAction), TResult)
+    End Function
+
+    ''' <summary>
+    ''' Reads from the form on its thread until pDone holds for the value (the form may still be
+    ''' loading), and returns the last value read.
+    ''' </summary>
+    Public Function ReadUntil(Of TResult)(pForm As Form, pRead As Func(Of TResult), pDone As Func(Of TResult, Boolean), Optional pTimeoutSeconds As Integer = 30) As TResult
+        Dim until = DateTime.Now.AddSeconds(pTimeoutSeconds)
+        Dim value As TResult
+        Do
+            Try
+                value = OnForm(pForm, pRead)
+                If pDone(value) Then Return value
+            Catch ex As Exception When DateTime.Now < until
+            End Try
+            Thread.Sleep(100)
+        Loop While DateTime.Now < until
+        Return value
+    End Function
+
+    Public Sub OnForm(pForm As Form, pAction As Action)
+        pForm.Invoke(pAction)
+    End Sub
+
+    Public Function Find(Of T As Control)(pForm As Form, pName As String) As T
+        Return DirectCast(pForm.Controls.Find(pName, True).First(), T)
+    End Function
+
+    Public Sub CloseForm(pForm As Form)
+        pForm.Invoke(Sub() pForm.Close())
+    End Sub
+End Module
