@@ -1,5 +1,8 @@
 Imports System.Threading
 
+' Forms, ports and the store are shared by the whole run, so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs forms of the program on their own STA thread, as Sub Main does, and reaches into them.
 ''' </summary>
