@@ -25,7 +25,7 @@ Public Class FormPowerShellScriptAlter
     ''' </summary>
     Protected Friend Event ItemChanged(ByVal sender As Object, ByVal e As EventArgs)
     ''' <summary>
-    ''' Opens in Modaless Mode
+    ''' Opens in Modal Mode
     ''' </summary>
     ''' <param name="pPowerShellScript"></param>
     ''' <param name="pNewPowerShellScript"></param>
@@ -34,9 +34,7 @@ Public Class FormPowerShellScriptAlter
     Public Overloads Function ShowDialog(ByVal pPowerShellScript As clsScript,
                                          Optional ByVal pNewPowerShellScript As Boolean = False,
                                          Optional ByVal pParameterList As List(Of clsParameter) = Nothing) As clsScript
-        ' This overload passes Dialog = False, so the form opens modeless and the call returns
-        ' without waiting for the user.
-        Return ShowX(pPowerShellScript, pNewPowerShellScript, pParameterList, False)
+        Return ShowX(pPowerShellScript, pNewPowerShellScript, pParameterList, True)
     End Function
 
     ''' <summary>
@@ -372,8 +370,10 @@ Public Class FormPowerShellScriptAlter
         _powerShellScript.PathToPowerShellScript = RichTextBoxPathToPowerShellScript.Text
         _powerShellScript.PathToOutputFile = RichTextBoxPathToOutputFile.Text
         _powerShellScript.ScriptType = CType(ComboBoxScriptType.SelectedItem, clsScript.ScriptTypes)
-        _powerShellScript.MParameter = ComboBoxMemoryParameter.SelectedItem
-        _powerShellScript.MParameter.ParameterValue = TextBoxValueMemory.Text
+        If Not IsNothing(ComboBoxMemoryParameter.SelectedItem) Then
+            _powerShellScript.MParameter = ComboBoxMemoryParameter.SelectedItem
+            _powerShellScript.MParameter.ParameterValue = TextBoxValueMemory.Text
+        End If
         ' Store first, then tell listeners, then clear _canceled so a modal ShowX returns the
         ' updated script instead of Nothing.
         XmlObject(Of clsScript).Save(_powerShellScript)
@@ -559,7 +559,7 @@ Public Class FormPowerShellScriptAlter
                             End If
                         End If
                     Next
-                    ComboBoxMemoryParameter.SelectedIndex = GurkenKönia
+                    If ComboBoxMemoryParameter.Items.Count > 0 Then ComboBoxMemoryParameter.SelectedIndex = GurkenKönia
                 End If
         End Select
     End Sub

@@ -115,15 +115,18 @@ Public Class clsScript
                                     Optional pScriptParameter As Hashtable = Nothing,
                                     Optional ByRef SapInfoList As List(Of FormInput.SapInfos) = Nothing)
 
-        ' SapInfoList must hold at least one entry here, because this runs outside the Try. The
-        ' first parameter whose name matches receives the value.
+        ' The first parameter of the latest entry whose name matches receives the value; without
+        ' an entry nothing is copied.
         If Me.ScriptType = ScriptTypes.Parameter Then
-            For Each lParameter In SapInfoList.LastOrDefault.ParameterList
-                If lParameter.ParameterName = MParameter.ParameterName Then
-                    lParameter.ParameterValue = MParameter.ParameterValue
-                    Exit Sub
-                End If
-            Next
+            If Not IsNothing(SapInfoList) AndAlso Not IsNothing(SapInfoList.LastOrDefault.ParameterList) Then
+                For Each lParameter In SapInfoList.LastOrDefault.ParameterList
+                    If lParameter.ParameterName = MParameter.ParameterName Then
+                        lParameter.ParameterValue = MParameter.ParameterValue
+                        Exit Sub
+                    End If
+                Next
+            End If
+            Exit Sub
         ElseIf IsNothing(powerShellScriptNameAndPath) Or String.IsNullOrEmpty(powerShellScriptNameAndPath) Or String.IsNullOrWhiteSpace(powerShellScriptNameAndPath) Or Not System.IO.File.Exists(powerShellScriptNameAndPath) Then
             ' A missing, blank or nonexistent path ends the call without any message.
             Exit Sub
