@@ -743,7 +743,10 @@ Public Class FormInput
                     timeLapse = Convert.ToInt32(Convert.ToDecimal(pWebScript.TimeLapse))
                 End If
             End If
-            WaitForComplete(timeLapse, pWebScript.Timeout, readyToExecute)
+            If Not WaitForComplete(timeLapse, pWebScript.Timeout, readyToExecute) Then
+                listOfExecuteReports.Add(ExecuteReport.WebScriptFailureReport("Error: Page not completed within " & pWebScript.Timeout & " seconds.", Nothing))
+                Exit For
+            End If
             Try
                 Select Case lControlElement.Action
                     Case clsControlElement.EnumAction.None
@@ -928,16 +931,22 @@ Public Class FormInput
         Return listOfExecuteReports
     End Function
 
-    Private Sub WaitForComplete(pElapsedTime As Integer, pTimeout As Integer, Optional pHasToWait As Boolean = True)
+    ''' <summary>
+    ''' Returns False when the page has not completed within pTimeout seconds.
+    ''' </summary>
+    Private Function WaitForComplete(pElapsedTime As Integer, pTimeout As Integer, Optional pHasToWait As Boolean = True) As Boolean
         If pHasToWait Then
             Dim elapsedTime As Integer = 0
+            Dim giveUp As DateTime = DateTime.Now.AddSeconds(pTimeout)
             Do While (_isDocumentCompleted = False) Or elapsedTime < pTimeout
+                If Not _isDocumentCompleted AndAlso DateTime.Now > giveUp Then Return False
                 System.Threading.Thread.Sleep(pElapsedTime)
                 elapsedTime += 1
                 Application.DoEvents()
             Loop
         End If
-    End Sub
+        Return True
+    End Function
 
     Private Sub WebBrowser1_NewWindow(sender As Object, e As CancelEventArgs) Handles WebBrowser1.NewWindow
         e.Cancel = True
