@@ -51,7 +51,6 @@ Public Class ClassRFC
                 ' function's interface from the system.
                 msapRFCC.Connection = GetConnection(Me._sapConfig).Connection2
                 msapRFC = msapRFCC.Add(strRFCName)
-                msapRFCC.Add(strRFCName)
                 Return True
             Else
                 CaptureFormExceptionStrings.Add("SAP Login failed.")

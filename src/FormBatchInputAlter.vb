@@ -1,6 +1,133 @@
+''' <summary>
+''' Edits one batch input: name, transaction code, SAP config, comment and the BDC rows, typed in or
+''' loaded from a tab-separated recording. Changes reach the object only on Save.
+''' </summary>
 Public Class FormBatchInputAlter
-    Inherits Form
+    Private _batchInput As clsBatchInput = Nothing
+    Private _sapConfig As Sap.SapConfig = Nothing
+    Private _instructions As New List(Of clsBatchInputInstructions)
+    ''' <summary>
+    ''' Starts as True, so closing the window any way other than Save returns Nothing.
+    ''' </summary>
+    Private _canceled As Boolean = True
+
+    Protected Friend Event ItemChanged(sender As Object, e As EventArgs)
+
+    ''' <summary>
+    ''' Returns the edited batch input after Save, Nothing otherwise. A Nothing argument edits a new
+    ''' one named "BatchInputN"; pNew with an object (guided configuration) keeps that object.
+    ''' </summary>
     Public Overloads Function ShowDialog(pBatchInput As clsBatchInput, Optional pNew As Boolean = False) As clsBatchInput
-        Return Nothing
+        _batchInput = If(pBatchInput, New clsBatchInput)
+        If String.IsNullOrEmpty(_batchInput.BatchInputName) Then _batchInput.BatchInputName = SetNewName()
+        _sapConfig = _batchInput.SapConfig
+        RichTextBoxBatchInputName.Text = _batchInput.BatchInputName
+        RichTextBoxTransactionCode.Text = _batchInput.TransactionCode
+        RichTextBoxComment.Text = _batchInput.Comment
+        ShowSapConfig()
+        ' The rows are edited as copies, so Cancel leaves the object's rows as they were.
+        For Each lRow In _batchInput.Instructions
+            _instructions.Add(New clsBatchInputInstructions(lRow.Program, lRow.Dynpro, lRow.Dynbegin, lRow.Fnam, lRow.Fval, lRow.Offset, lRow.Length))
+        Next
+
+        MyBase.ShowDialog()
+
+        If _canceled Then
+            Return Nothing
+        End If
+        _batchInput.BatchInputName = RichTextBoxBatchInputName.Text
+        _batchInput.TransactionCode = RichTextBoxTransactionCode.Text
+        _batchInput.Comment = RichTextBoxComment.Text
+        _batchInput.SapConfig = _sapConfig
+        _batchInput.Instructions = _instructions
+        Return _batchInput
+    End Function
+
+    Private Sub FormBatchInputAlter_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ShowInstructions()
+    End Sub
+
+    ''' <summary>
+    ''' The grid edits _instructions itself; rows added in the grid go into it.
+    ''' </summary>
+    Private Sub ShowInstructions()
+        DataGridViewInstructions.DataSource = New ComponentModel.BindingList(Of clsBatchInputInstructions)(_instructions)
+        DataGridViewInstructions.AutoResizeColumns()
+    End Sub
+
+    Private Sub ShowSapConfig()
+        RichTextBoxSapConfig.Text = If(IsNothing(_sapConfig), "", _sapConfig.ConfigName)
+    End Sub
+
+    Private Sub ButtonSelectSapConfig_Click(sender As Object, e As EventArgs) Handles ButtonSelectSapConfig.Click
+        Dim form As New FormSapConfigSelect
+        Dim lSapConfig As Sap.SapConfig = form.ShowDialog(New List(Of Sap.SapConfig))
+        If Not IsNothing(lSapConfig) Then
+            _sapConfig = lSapConfig
+            ShowSapConfig()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Edits the chosen SAP config, or a new one, and stores it so the batch input can refer to it.
+    ''' </summary>
+    Private Sub ButtonAlterSapConfig_Click(sender As Object, e As EventArgs) Handles ButtonAlterSapConfig.Click
+        Dim form As New FormSapConfigAlter
+        Dim lSapConfig As Sap.SapConfig = form.ShowDialog(If(_sapConfig, New Sap.SapConfig), False)
+        If Not IsNothing(lSapConfig) Then
+            XmlObject(Of Sap.SapConfig).Save(lSapConfig)
+            _sapConfig = lSapConfig
+            ShowSapConfig()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads a tab-separated recording (program, dynpro, dynbegin, field name, field value); a "T" row
+    ''' names the transaction code.
+    ''' </summary>
+    Private Sub ButtonLoadRecording_Click(sender As Object, e As EventArgs) Handles ButtonLoadRecording.Click
+        Dim dialog As New OpenFileDialog
+        dialog.Filter = "Recording|*.txt|All Files|*.*"
+        If dialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+
+        Dim lRecording As New clsBatchInput
+        Dim lLoaded As Boolean
+        Try
+            lLoaded = lRecording.LoadInstructionsFromTXT(dialog.FileName)
+        Catch ex As Exception
+            MsgBox("The recording could not be read: " & ex.Message)
+            Exit Sub
+        End Try
+        If lLoaded Then
+            _instructions.Clear()
+            _instructions.AddRange(lRecording.Instructions)
+            ShowInstructions()
+            If Not String.IsNullOrEmpty(lRecording.TransactionCode) Then RichTextBoxTransactionCode.Text = lRecording.TransactionCode
+        Else
+            MsgBox("File not found.")
+        End If
+    End Sub
+
+    Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
+        DataGridViewInstructions.EndEdit()
+        ' The grid's new-row line can leave an empty row behind.
+        _instructions.RemoveAll(Function(x) String.IsNullOrEmpty(x.Program & x.Dynpro & x.Dynbegin & x.Fnam & x.Fval))
+        RaiseEvent ItemChanged(Me, EventArgs.Empty)
+        _canceled = False
+        Me.Close()
+    End Sub
+
+    Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
+        _canceled = True
+        Me.Close()
+    End Sub
+
+    Private Function SetNewName() As String
+        Dim lBatchInputs As List(Of clsBatchInput) = XmlObject(Of clsBatchInput).LoadAll()
+        Dim lCount As Integer = 1
+        Do While lBatchInputs.Any(Function(x) x.BatchInputName = "BatchInput" & lCount)
+            lCount += 1
+        Loop
+        Return "BatchInput" & lCount
     End Function
 End Class

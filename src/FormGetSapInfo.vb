@@ -1,7 +1,7 @@
 Public Class FormGetSapInfo
-    Public Structure SapInfoContainer
-        Dim ScreenNumber, Program, MessageID, MessageType, MessageNumber As String
-    End Structure
+    Public Class SapInfoContainer
+        Public ScreenNumber, Program, MessageID, MessageType, MessageNumber As String
+    End Class
 
     Public SapInfoList As New List(Of SapInfoContainer)
     Private _canceled As Boolean = True
@@ -28,7 +28,7 @@ Public Class FormGetSapInfo
 
         MyBase.ShowDialog()
 
-        'CANCELED - return empty
+        'CANCELED - return Nothing
 
         If _canceled OrElse ListBox1.SelectedIndex < 0 Then
             Return Nothing

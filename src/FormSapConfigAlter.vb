@@ -99,8 +99,10 @@ Public Class FormSapConfigAlter
 
         If IsNothing(lSapConfig) = False Then
 
-            ' Replaces the whole object; ConfigName and password are not taken from SAP Logon and
-            ' are copied in from the boxes on Save.
+            ' Replaces the whole object but keeps its GUID, so the profile being edited stays one
+            ' file; ConfigName and password are not taken from SAP Logon and are copied in from the
+            ' boxes on Save.
+            lSapConfig.GUID = _sapConfig.GUID
             _sapConfig = lSapConfig
             Me.RichTextBoxApplicationServer.Text = lSapConfig.ApplicationServer
             Me.RichTextBoxClient.Text = lSapConfig.Client

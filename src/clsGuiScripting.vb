@@ -545,7 +545,7 @@ Public Class clsGuiScripting
         ' before any script ran, even if an earlier match navigates away.
         transaction = sessionInfo.Program
         screenNumber = sessionInfo.ScreenNumber
-        ' All matching scripts run in list order on the same session, not just the first.
+        ' All active matching scripts run in list order on the same session, not just the first.
         For i As Integer = 0 To Me.Scripts.Count - 1
             Dim acScript As GuiScript = Me.Scripts(i)
             Dim pc As Boolean
@@ -572,7 +572,7 @@ Public Class clsGuiScripting
             Else
                 sn = True
             End If
-            If pc And sn Then
+            If acScript.Active AndAlso pc And sn Then
                 scriptCounter += 1
                 er.Add(Execute(pValue, parameters, Me.Scripts(i), session))
             End If
@@ -697,10 +697,12 @@ Public Class clsGuiScripting
     End Function
 
     Private Function InsertDynamicValues(ByVal pValue As String, ByVal pToChange() As String, ByVal parameters As List(Of clsParameter)) As String()
+        ' A new array, so the script keeps its placeholders for the next scan.
+        Dim result(pToChange.Length - 1) As String
         For i As Integer = 0 To pToChange.Length - 1
-            pToChange(i) = InsertDynamicValue2(pValue, pToChange(i), 0, -1, parameters)
+            result(i) = InsertDynamicValue2(pValue, pToChange(i), 0, -1, parameters)
         Next
-        Return pToChange
+        Return result
     End Function
 
     ''' <summary>

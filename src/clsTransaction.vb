@@ -275,7 +275,12 @@ Public Class clsTransaction
                                         .WindowStyle = ProcessWindowStyle.Hidden
                                         .CreateNoWindow = True
                                     End With
-                                    process.Start()
+                                    ' cmd.exe is not everywhere; the scan's report still goes back.
+                                    Try
+                                        process.Start()
+                                    Catch ex As Exception
+                                        CaptureFormExceptionStrings.Add("CMD-Command failed: " & ex.Message)
+                                    End Try
                                 ElseIf lDynpro And lProgram And Not IsNothing(MessageHandlingList(k).PowerShellFile) AndAlso Not String.IsNullOrWhiteSpace(MessageHandlingList(k).PowerShellFile) AndAlso Not String.IsNullOrEmpty(MessageHandlingList(k).PowerShellFile) Then
                                     Dim lSpecialScript As New clsScript
                                     lSpecialScript.PathToPowerShellScript = MessageHandlingList(k).PowerShellFile
@@ -293,7 +298,11 @@ Public Class clsTransaction
                                     ' missing file is silently skipped.
                                     Dim lSoundFile As String = InsertDynamicValue2(lErg(i).Value, MessageHandlingList(k).SoundFile, 0, -1, Nothing)
                                     If File.Exists(lSoundFile) Then
-                                        My.Computer.Audio.Play(lSoundFile)
+                                        Try
+                                            My.Computer.Audio.Play(lSoundFile)
+                                        Catch ex As Exception
+                                            CaptureFormExceptionStrings.Add("Sound failed: " & ex.Message)
+                                        End Try
                                     End If
                                 End If
                                 Try
@@ -322,9 +331,11 @@ Public Class clsTransaction
 
                 Return lErg
             End If
-
-            Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
         Next
+
+        If RegExValids.Count > 0 Then
+            Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
+        End If
 
         ' Reached when no valid pattern is configured.
         Return New List(Of ExecuteReport) From {ExecuteReport.RegExFailureReport("Invalid Scan", Nothing)}

@@ -47,6 +47,10 @@ Namespace SAPFEWSELib
             SapStandIn.Print(Id & ".sendVKey " & vKey)
         End Sub
 
+        Public Sub doubleClickNode(pNodeKey As String)
+            SapStandIn.Print(Id & ".doubleClickNode """ & pNodeKey & """")
+        End Sub
+
         Public Sub maximize()
             SapStandIn.Print(Id & ".maximize")
         End Sub
@@ -212,7 +216,8 @@ End Module
 
 ''' <summary>
 ''' State and output of the SAP stand-ins. Each line a run writes is one call that reached "SAP".
-''' Command lines (from tests, or from standard input when it is redirected) act as the SAP user:
+''' Command lines (from tests, from the environment variable SAP_STANDIN separated by ";", or from
+''' standard input when it is redirected) act as the SAP user:
 ''' "screen PROGRAM NUMBER", "focus ID [TEXT]", "sbar TYPE ID NUMBER [TEXT]", "session" (one more
 ''' session on the first connection), "logon USER PASSWORD CLIENT SYSNR SERVER LANGUAGE" (the SAP
 ''' Logon entry the interactive logon answers with), "reset".
@@ -224,6 +229,9 @@ Public Class SapStandIn
     Private Shared _repeats As Integer
 
     Shared Sub New()
+        For Each lLine In Split(If(Environment.GetEnvironmentVariable("SAP_STANDIN"), ""), ";")
+            If lLine.Trim() <> "" Then Command(lLine)
+        Next
         If Console.IsInputRedirected Then
             Dim reader As New Threading.Thread(Sub()
                                                    Dim line As String = Console.ReadLine()

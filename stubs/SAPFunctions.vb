@@ -9,6 +9,10 @@ Namespace SAPFunctionsOCX
 
         Public Property Connection As Object = New SAPFunctionsOCX.Connection
 
+        Public Sub New()
+            SapStandIn.Print("CreateObject(""SAP.Functions"")")
+        End Sub
+
         ''' <summary>
         ''' Nothing for an unknown function module or without a logged-on connection.
         ''' </summary>
