@@ -26,7 +26,7 @@ Partial Class FormGuiScriptingAlter
         Me.LabelGuiScriptingName = New System.Windows.Forms.Label()
         Me.RichTextBoxGuiScriptingName = New System.Windows.Forms.RichTextBox()
         Me.LabelTimeOut = New System.Windows.Forms.Label()
-        Me.NumericUpDownTimeOut = New System.Windows.Forms.NumericUpDown()
+        Me.RichTextBoxTimeOut = New System.Windows.Forms.RichTextBox()
         Me.CheckBoxAutoLogin = New System.Windows.Forms.CheckBox()
         Me.LabelSystemString = New System.Windows.Forms.Label()
         Me.RichTextBoxSystemString = New System.Windows.Forms.RichTextBox()
@@ -41,7 +41,6 @@ Partial Class FormGuiScriptingAlter
         Me.TabControlScripts = New System.Windows.Forms.TabControl()
         Me.ButtonCancel = New System.Windows.Forms.Button()
         Me.ButtonSave = New System.Windows.Forms.Button()
-        CType(Me.NumericUpDownTimeOut, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'LabelGuiScriptingName
@@ -73,13 +72,13 @@ Partial Class FormGuiScriptingAlter
         Me.LabelTimeOut.TabIndex = 2
         Me.LabelTimeOut.Text = "Time-out (s):"
         '
-        'NumericUpDownTimeOut
+        'RichTextBoxTimeOut
         '
-        Me.NumericUpDownTimeOut.Location = New System.Drawing.Point(111, 38)
-        Me.NumericUpDownTimeOut.Maximum = New Decimal(New Integer() {3600, 0, 0, 0})
-        Me.NumericUpDownTimeOut.Name = "NumericUpDownTimeOut"
-        Me.NumericUpDownTimeOut.Size = New System.Drawing.Size(60, 20)
-        Me.NumericUpDownTimeOut.TabIndex = 3
+        Me.RichTextBoxTimeOut.Location = New System.Drawing.Point(111, 38)
+        Me.RichTextBoxTimeOut.Multiline = False
+        Me.RichTextBoxTimeOut.Name = "RichTextBoxTimeOut"
+        Me.RichTextBoxTimeOut.Size = New System.Drawing.Size(60, 20)
+        Me.RichTextBoxTimeOut.TabIndex = 3
         '
         'CheckBoxAutoLogin
         '
@@ -238,14 +237,13 @@ Partial Class FormGuiScriptingAlter
         Me.Controls.Add(Me.RichTextBoxSystemString)
         Me.Controls.Add(Me.LabelSystemString)
         Me.Controls.Add(Me.CheckBoxAutoLogin)
-        Me.Controls.Add(Me.NumericUpDownTimeOut)
+        Me.Controls.Add(Me.RichTextBoxTimeOut)
         Me.Controls.Add(Me.LabelTimeOut)
         Me.Controls.Add(Me.RichTextBoxGuiScriptingName)
         Me.Controls.Add(Me.LabelGuiScriptingName)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "FormGuiScriptingAlter"
         Me.Text = "scanTX   GUI Scripting"
-        CType(Me.NumericUpDownTimeOut, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -254,7 +252,7 @@ Partial Class FormGuiScriptingAlter
     Friend WithEvents LabelGuiScriptingName As Label
     Friend WithEvents RichTextBoxGuiScriptingName As RichTextBox
     Friend WithEvents LabelTimeOut As Label
-    Friend WithEvents NumericUpDownTimeOut As NumericUpDown
+    Friend WithEvents RichTextBoxTimeOut As RichTextBox
     Friend WithEvents CheckBoxAutoLogin As CheckBox
     Friend WithEvents LabelSystemString As Label
     Friend WithEvents RichTextBoxSystemString As RichTextBox

@@ -20,7 +20,7 @@ Public Class FormGuiScriptingAlter
         _guiScripting = If(pGuiScripting, New clsGuiScripting)
         If String.IsNullOrEmpty(_guiScripting.GuiScriptingName) Then _guiScripting.GuiScriptingName = SetNewName()
         RichTextBoxGuiScriptingName.Text = _guiScripting.GuiScriptingName
-        NumericUpDownTimeOut.Value = _guiScripting.TimeOut
+        RichTextBoxTimeOut.Text = _guiScripting.TimeOut
         CheckBoxAutoLogin.Checked = _guiScripting.AutoLogin
         RichTextBoxSystemString.Text = _guiScripting.SystemString
         RichTextBoxLoginName.Text = _guiScripting.LoginName
@@ -41,7 +41,7 @@ Public Class FormGuiScriptingAlter
             Return Nothing
         End If
         _guiScripting.GuiScriptingName = RichTextBoxGuiScriptingName.Text
-        _guiScripting.TimeOut = CInt(NumericUpDownTimeOut.Value)
+        _guiScripting.TimeOut = CInt(Val(RichTextBoxTimeOut.Text))
         _guiScripting.AutoLogin = CheckBoxAutoLogin.Checked
         _guiScripting.SystemString = RichTextBoxSystemString.Text
         _guiScripting.LoginName = RichTextBoxLoginName.Text
@@ -110,19 +110,35 @@ Public Class FormGuiScriptingAlter
         Dim buttonRecording As New Button With {.Width = 150}
         AddControl(result, buttonRecording, "ButtonLoadRecording", "Load Recording (.vbs)", 470, 34)
         AddHandler buttonRecording.Click, AddressOf ButtonLoadRecording_Click
+        Dim buttonCommand As New Button With {.Width = 110}
+        AddControl(result, buttonCommand, "ButtonAddCommand", "Add Command", 630, 34)
+        AddHandler buttonCommand.Click, AddressOf ButtonAddCommand_Click
 
-        Dim commands As New BindingSource With {.DataSource = pScript.ScriptCommands}
-        AddHandler commands.AddingNew, Sub(sender, e) e.NewObject = New clsGuiScripting.GuiScriptCommand With {.Param = {String.Empty}}
-        Dim grid As New DataGridView With {.AutoGenerateColumns = False, .Size = New Size(result.ClientSize.Width - 20, result.ClientSize.Height - 98), .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
+        Dim grid As New DataGridView With {.AutoGenerateColumns = False, .AllowUserToAddRows = False, .Size = New Size(result.ClientSize.Width - 20, result.ClientSize.Height - 98), .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
         For Each lProperty In {"Position", "Identifier", "Method", "Value", "Parameters", "Offset", "Length"}
             grid.Columns.Add(New DataGridViewTextBoxColumn With {.Name = lProperty, .HeaderText = lProperty, .DataPropertyName = If(lProperty = "Parameters", "", lProperty)})
         Next
         AddHandler grid.CellFormatting, AddressOf DataGridViewCommands_CellFormatting
-        AddHandler grid.CellParsing, AddressOf DataGridViewCommands_CellParsing
-        grid.DataSource = commands
+        AddHandler grid.CellValueChanged, AddressOf DataGridViewCommands_CellValueChanged
         AddControl(result, grid, "DataGridViewCommands", "", 10, 88)
+        ShowCommands(grid, pScript)
         Return result
     End Function
+
+    ''' <summary>
+    ''' The grid edits the script's command list itself; Del removes the selected row from it.
+    ''' </summary>
+    Private Sub ShowCommands(pGrid As DataGridView, pScript As clsGuiScripting.GuiScript)
+        pGrid.DataSource = New ComponentModel.BindingList(Of clsGuiScripting.GuiScriptCommand)(pScript.ScriptCommands)
+        pGrid.AutoResizeColumns()
+    End Sub
+
+    Private Sub ButtonAddCommand_Click(sender As Object, e As EventArgs)
+        Dim lPage As TabPage = CType(sender, Button).Parent
+        Dim lScript As clsGuiScripting.GuiScript = lPage.Tag
+        lScript.ScriptCommands.Add(New clsGuiScripting.GuiScriptCommand With {.Position = lScript.ScriptCommands.Count, .Param = {String.Empty}})
+        ShowCommands(lPage.Controls("DataGridViewCommands"), lScript)
+    End Sub
 
     ''' <summary>
     ''' The Parameters column shows and edits Param as comma-separated text, e.g. "0, X".
@@ -135,10 +151,10 @@ Public Class FormGuiScriptingAlter
         End If
     End Sub
 
-    Private Sub DataGridViewCommands_CellParsing(sender As Object, e As DataGridViewCellParsingEventArgs)
+    Private Sub DataGridViewCommands_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
         Dim grid As DataGridView = sender
-        If grid.Columns(e.ColumnIndex).Name = "Parameters" AndAlso TypeOf grid.Rows(e.RowIndex).DataBoundItem Is clsGuiScripting.GuiScriptCommand Then
-            DirectCast(grid.Rows(e.RowIndex).DataBoundItem, clsGuiScripting.GuiScriptCommand).Param = CStr(e.Value).Split(","c).Select(Function(x) x.Trim).ToArray()
+        If e.RowIndex >= 0 AndAlso grid.Columns(e.ColumnIndex).Name = "Parameters" AndAlso TypeOf grid.Rows(e.RowIndex).DataBoundItem Is clsGuiScripting.GuiScriptCommand Then
+            DirectCast(grid.Rows(e.RowIndex).DataBoundItem, clsGuiScripting.GuiScriptCommand).Param = CStr(grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & "").Split(","c).Select(Function(x) x.Trim).ToArray()
         End If
     End Sub
 
@@ -181,9 +197,7 @@ Public Class FormGuiScriptingAlter
         End Try
         lScript.ScriptCommands.Clear()
         lScript.ScriptCommands.AddRange(lRecording.Scripts(0).ScriptCommands)
-        Dim grid As DataGridView = lPage.Controls("DataGridViewCommands")
-        DirectCast(grid.DataSource, BindingSource).ResetBindings(False)
-        grid.AutoResizeColumns()
+        ShowCommands(lPage.Controls("DataGridViewCommands"), lScript)
     End Sub
 
     Private Sub ButtonAddScript_Click(sender As Object, e As EventArgs) Handles ButtonAddScript.Click
@@ -201,8 +215,7 @@ Public Class FormGuiScriptingAlter
         For Each lPage As TabPage In TabControlScripts.TabPages
             Dim grid As DataGridView = lPage.Controls("DataGridViewCommands")
             grid.EndEdit()
-            DirectCast(grid.DataSource, BindingSource).EndEdit()
-            ' The grid's new-row line can leave an empty command behind.
+            ' An added command left without an element is dropped.
             DirectCast(lPage.Tag, clsGuiScripting.GuiScript).ScriptCommands.RemoveAll(Function(x) String.IsNullOrEmpty(x.Identifier))
         Next
         RaiseEvent ItemChanged(Me, EventArgs.Empty)

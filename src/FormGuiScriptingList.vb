@@ -130,6 +130,11 @@ Public Class FormGuiScriptingList
         xFormGuiScripting = New FormGuiScriptingAlter
         xGuiScriptingCopy = New clsGuiScripting
         xGuiScriptingCopy.Scripts = GetSelectedItem.Scripts
+        xGuiScriptingCopy.TimeOut = GetSelectedItem.TimeOut
+        xGuiScriptingCopy.SystemString = GetSelectedItem.SystemString
+        xGuiScriptingCopy.AutoLogin = GetSelectedItem.AutoLogin
+        xGuiScriptingCopy.LoginName = GetSelectedItem.LoginName
+        xGuiScriptingCopy.LoginPassword = GetSelectedItem.LoginPassword
         ' The "N" suffix sets the copy's name apart from the source's, e.g. "Login" becomes
         ' "LoginN".
         xGuiScriptingCopy.GuiScriptingName = GetSelectedItem.GuiScriptingName + "N"

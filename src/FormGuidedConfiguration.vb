@@ -199,17 +199,17 @@ Public Class FormGuidedConfiguration
             clsT.GuiScripting = guiScripting
             clsT.RegExValids = valids
             clsT.RegExFaulty = faulties
-            clsT.TransactionName = "Transaction1"
+            clsT.TransactionName = NextName("Transaction", XmlObject(Of clsTransaction).LoadAll.Select(Function(x) x.TransactionName))
             clsT.TransactionType = clsTransaction.TransactionTypes.GuiScripting
             XmlObject(Of clsTransaction).Save(clsT)
             Dim clsA As New clsActivity
-            clsA.ActivityName = "Activity1"
+            clsA.ActivityName = NextName("Activity", XmlObject(Of clsActivity).LoadAll.Select(Function(x) x.ActivityName))
             clsA.Transactions.Add(clsT)
             XmlObject(Of clsActivity).Save(clsA)
             Dim scanner As New clsScanner
             scanner.Activities.Add(clsA)
             scanner.Active = True
-            scanner.ScannerName = "Scanner1"
+            scanner.ScannerName = NextName("Scanner", XmlObject(Of clsScanner).LoadAll.Select(Function(x) x.ScannerName))
             scanner.ScannerTypeString = ComboBoxReceivingVia.Text
             scanner.RS232Setting = rs232Settings
             XmlObject(Of clsScanner).Save(scanner)
@@ -218,6 +218,18 @@ Public Class FormGuidedConfiguration
         ' Listeners get this after the form closes, so they can reload the saved objects.
         RaiseEvent ItemChanged(Me, EventArgs.Empty)
     End Sub
+
+    ''' <summary>
+    ''' The first of pBase1, pBase2, ... that no stored object is named, as the Batch Input branch
+    ''' names them.
+    ''' </summary>
+    Private Function NextName(pBase As String, pNames As IEnumerable(Of String)) As String
+        Dim lCount As Integer = 1
+        Do While pNames.Contains(pBase & lCount)
+            lCount += 1
+        Loop
+        Return pBase & lCount
+    End Function
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxReceivingVia.SelectedIndexChanged
         ComboBoxReceivingVia.BackColor = Color.LightGreen

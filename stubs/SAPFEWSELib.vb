@@ -60,7 +60,14 @@ Namespace SAPFEWSELib
         ''' </summary>
         Public Sub setFocus()
             SapStandIn.Print(Id & ".setFocus")
-            If Session IsNot Nothing Then Session.OnFocusChanged(Me)
+            Session.OnFocusChanged(Me)
+        End Sub
+
+        ''' <summary>
+        ''' What the SAP user types, not a call from a script.
+        ''' </summary>
+        Friend Sub Type(pText As String)
+            _text = pText
         End Sub
     End Class
 
@@ -128,6 +135,10 @@ Namespace SAPFEWSELib
         ''' </summary>
         Public Function findById(id As String, Optional raise As Object = Nothing) As Object
             SapStandIn.Print(Me.Id & ".findById(""" & id & """)")
+            Return Component(id)
+        End Function
+
+        Friend Function Component(id As String) As GuiVComponent
             Dim key As String = id.Substring(Math.Max(0, id.IndexOf("wnd[")))
             If Not _components.ContainsKey(key) Then
                 _components(key) = New GuiVComponent With {.Id = Me.Id & "/" & key, .Name = key.Split("/"c).Last(), .Session = Me}
@@ -289,15 +300,15 @@ Public Class SapStandIn
                 Session.Info.Program = words(1)
                 Session.Info.ScreenNumber = CInt(words(2))
             Case "focus"
-                Dim component As SAPFEWSELib.GuiVComponent = Session.findById(words(1))
-                If words.Length > 2 Then component.Text = rest(2)
-                component.setFocus()
+                Dim component As SAPFEWSELib.GuiVComponent = Session.Component(words(1))
+                If words.Length > 2 Then component.Type(rest(2))
+                Session.OnFocusChanged(component)
             Case "sbar"
-                Dim bar As SAPFEWSELib.GuiStatusbar = Session.findById("wnd[0]/sbar")
+                Dim bar As SAPFEWSELib.GuiStatusbar = Session.Component("wnd[0]/sbar")
                 bar.MessageType = words(1)
                 bar.MessageId = words(2)
                 bar.MessageNumber = words(3)
-                bar.Text = rest(4)
+                bar.Type(rest(4))
             Case "session"
                 DirectCast(Application.Children(0), SAPFEWSELib.GuiConnection).AddSession()
             Case "logon"
