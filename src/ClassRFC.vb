@@ -119,6 +119,8 @@ Public Class ClassRFC
             If T_BDCMESSAGES.RowCount = 0 Then
                 Error_type = ExecuteReport.ErrorType2.Success
                 rep = New ExecuteReport(True, ExecuteReport.ExecuteErrorType.BatchExecuteFailure, Error_type, "NO_MESSG")
+                rep.[Value] = XScanValue
+                rep.ErrorType = ExecuteReport.ExecuteErrorType.None
             Else
                 ' Each message replaces rep, so the report returned belongs to the last message
                 ' row.

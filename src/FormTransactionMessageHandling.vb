@@ -145,7 +145,7 @@ Public Class FormTransactionMessageHandling
         buttonPowerShell.Text = "..."
         ' The X position uses the text box's width at creation time. The Resize handler later
         ' moves the button next to the stretched box.
-        buttonPowerShell.Location = New Point(textBoxPowerShell.Location.X + textBoxPowerShell.Width + 10, 155)
+        buttonPowerShell.Location = New Point(textBoxPowerShell.Location.X + textBoxPowerShell.Width + 10, textBoxPowerShell.Location.Y)
         buttonPowerShell.Size = New Size(textBoxPowerShell.Height + 5, textBoxPowerShell.Height)
         AddHandler buttonPowerShell.Click, AddressOf ButtonSearchPowerShellFile_Click
         result.Controls.Add(buttonPowerShell)
@@ -224,7 +224,7 @@ Public Class FormTransactionMessageHandling
         Dim buttonACKresult As New Button
         buttonACKresult.Name = "ButtonSearchACKresult"
         buttonACKresult.Text = "..."
-        buttonACKresult.Location = New Point(textBoxSoundFile.Location.X + textBoxSoundFile.Width + 10, 160)
+        buttonACKresult.Location = New Point(ComboBoxownACKresult.Location.X + ComboBoxownACKresult.Width + 10, ComboBoxownACKresult.Location.Y)
         buttonACKresult.Size = New Size(textBoxSoundFile.Height + 5, textBoxSoundFile.Height)
         AddHandler buttonACKresult.Click, AddressOf ButtonSearchACKresult_Click
         result.Controls.Add(buttonACKresult)
