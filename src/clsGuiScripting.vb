@@ -457,12 +457,13 @@ Public Class clsGuiScripting
                 value = String.Empty
             End If
             ' Only lines without a value are split on a space into a method and comma-separated
-            ' parameters. A method without a space keeps Param as a single empty string.
+            ' parameters, without their quotes as for values. A method without a space keeps Param
+            ' as a single empty string.
             If String.IsNullOrEmpty(value) Then
                 Dim par() As String = method.Split(" ")
                 If par.Count > 1 Then
                     method = par(0)
-                    param = par(1).Split(",")
+                    param = par(1).Replace("""", "").Split(",")
                 End If
             End If
             ' Position counts from 0 at the first line read.

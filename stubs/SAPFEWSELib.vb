@@ -316,6 +316,8 @@ Public Class SapStandIn
             Case "reset"
                 SyncLock _lock
                     _application = Nothing
+                    _lastLine = Nothing
+                    _repeats = 0
                 End SyncLock
                 SAPFunctionsOCX.Connection.LogonEntry = Nothing
         End Select

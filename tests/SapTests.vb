@@ -1,0 +1,310 @@
+Imports System.Text.RegularExpressions
+Imports System.Threading
+
+''' <summary>
+''' SAP configs, batch input, GUI scripting, transactions, parameters and the guided configuration,
+''' run against the SAP stand-ins (stubs/SAPFunctions.vb, stubs/SAPFEWSELib.vb).
+''' </summary>
+Public Class SapTests
+    Private Shared Function NewSapConfig() As Sap.SapConfig
+        Return New Sap.SapConfig With {.ConfigName = "SapTests config", .SUser = "DEV", .SapPassword = "pw", .Client = "100", .SystemNumber = "00", .ApplicationServer = "127.0.0.1", .Language = "EN"}
+    End Function
+
+    Private Shared Function ScannerFor(pTransaction As clsTransaction) As clsScanner
+        Dim activity As New clsActivity
+        activity.Transactions.Add(pTransaction)
+        Dim scanner As New clsScanner With {.Active = True}
+        scanner.Activities.Add(activity)
+        Return scanner
+    End Function
+
+    <Fact>
+    Public Sub SapConfigListEditTestsTheConnectionAndTakesTheSapLogonEntryIntoTheSameProfile()
+        SapStandIn.Command("reset")
+        SapStandIn.Command("logon LOGONUSER pw 200 01 127.0.0.1 DE")
+        Dim config As Sap.SapConfig = NewSapConfig()
+        config.SUser = ""
+        XmlObject(Of Sap.SapConfig).Save(config)
+        Try
+            Dim list = StartAndWaitFor(Of FormSapConfigList)(Sub() Application.Run(New FormSapConfigList))
+            Dim grid = Find(Of DataGridView)(list, "DataGridViewActivityOverview")
+            ReadUntil(list, Function() grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) DirectCast(r.DataBoundItem, Sap.SapConfig).GUID = config.GUID), Function(r) r IsNot Nothing).Selected = True
+            Click(list, "ButtonEditSapConfig")
+            Dim alter = WaitFor(Of FormSapConfigAlter)()
+            Click(alter, "ButtonTestConnection")
+            Assert.Equal("Fill empty Fields.", CloseMessageBox())
+            Click(alter, "ButtonSAPLogin")
+            ReadUntil(alter, Function() Find(Of RichTextBox)(alter, "RichTextBoxUser").Text, Function(x) x = "LOGONUSER")
+            Click(alter, "ButtonTestConnection")
+            Assert.Equal("Tested successfully.", CloseMessageBox())
+            Click(alter, "ButtonSave")
+            WaitClosed(alter)
+            CloseForm(list)
+            Dim stored = XmlObject(Of Sap.SapConfig).LoadAll().FindAll(Function(x) x.ConfigName = "SapTests config")
+            Assert.Equal({config.GUID}, stored.Select(Function(x) x.GUID))
+            Assert.Equal({"LOGONUSER", "200", "DE"}, {stored(0).SUser, stored(0).Client, stored(0).Language})
+        Finally
+            XmlObject(Of Sap.SapConfig).Delete(config)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BatchInputScanCallsTheTransactionWithTheScanInItsField()
+        Dim batchInput As New clsBatchInput With {.TransactionCode = "MM02", .SapConfig = NewSapConfig()}
+        batchInput.Add("SAPLMGMM", "0060", "X", "", "", 0, 0)
+        batchInput.Add("", "", "", "RMMG1-MATNR", "%VALUE%", 0, 0)
+        Dim transaction As New clsTransaction With {.TransactionType = clsTransaction.TransactionTypes.BatchInput, .BatchInput = batchInput}
+        transaction.RegExValids.Add(New Regex("^47"))
+        Dim reports As List(Of ExecuteReport) = Nothing
+        Dim output = SapOutput(Sub() reports = ScannerFor(transaction).ProcessCompeleteScan("4711"))
+        Assert.Contains("CALL_TRANSACTION_FROM_TABLE.Call I_TCODE=MM02 I_MODE=N I_UPDATE=A", output)
+        Assert.Contains("FNAM=RMMG1-MATNR FVAL=4711", output)
+        Assert.Equal({"NO_MESSG", "4711"}, {reports(0).CustomErrorMessage, reports(0).Value})
+    End Sub
+
+    <Fact>
+    Public Sub BatchInputDialogReturnsEditsOnSaveOnlyAndNamesANewOne()
+        Dim batchInput As New clsBatchInput With {.BatchInputName = "SapTests batch input"}
+        batchInput.Add("", "", "", "RMMG1-MATNR", "old", 0, 0)
+        For Each lSave In {False, True}
+            Dim dialog As New Dialog(Of FormBatchInputAlter)(Function() New FormBatchInputAlter().ShowDialog(batchInput))
+            Dim grid = Find(Of DataGridView)(dialog.Form, "DataGridViewInstructions")
+            ReadUntil(dialog.Form, Function() grid.Rows.Count, Function(x) x > 0)
+            OnForm(dialog.Form, Sub() grid.Rows(0).Cells("Fval").Value = "%VALUE%")
+            Click(dialog.Form, If(lSave, "ButtonSave", "ButtonCancel"))
+            Assert.Same(If(lSave, batchInput, Nothing), dialog.Result())
+            Assert.Equal(If(lSave, "%VALUE%", "old"), batchInput.Instructions(0).Fval)
+        Next
+        Dim newOne As New Dialog(Of FormBatchInputAlter)(Function() New FormBatchInputAlter().ShowDialog(Nothing, True))
+        Click(newOne.Form, "ButtonSave")
+        Assert.StartsWith("BatchInput", DirectCast(newOne.Result(), clsBatchInput).BatchInputName)
+    End Sub
+
+    <Fact>
+    Public Sub GuiScriptingScanPlaysTheActiveMatchingScriptAndKeepsItsPlaceholders()
+        SapStandIn.Command("reset")
+        SapStandIn.Command("screen SAPLMGMM 60")
+        SapStandIn.Command("sbar S M3 800 Material displayed")
+        Dim recording = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(recording, String.Join(vbCrLf, Enumerable.Repeat("'header", 14).Concat({
+            "session.findById(""wnd[0]/usr/ctxtRMMG1-MATNR"").text = ""%VALUE%""",
+            "session.findById(""wnd[0]/usr/ctxtRMMG1-MATNR"").caretPosition = 4",
+            "session.findById(""wnd[0]/usr/cntlTREE/shellcont/shell"").doubleClickNode ""%VALUE%""", ""})))
+        Dim scripting As New clsGuiScripting With {.TimeOut = 1}
+        scripting.InterpretFile(recording, 0)
+        IO.File.Delete(recording)
+        With scripting.Scripts(0)
+            .Active = True
+            .CheckProgram = True
+            .Program = "SAPLMGMM"
+        End With
+        scripting.Scripts(1).ScriptCommands.Add(New clsGuiScripting.GuiScriptCommand(0, "wnd[0]/usr/txtINACTIVE", "text", "x", {""}, 0, 0))
+        Dim transaction As New clsTransaction With {.TransactionType = clsTransaction.TransactionTypes.GuiScripting, .GuiScripting = scripting}
+        transaction.RegExValids.Add(New Regex("."))
+        Dim scanner = ScannerFor(transaction)
+        SapOutput(Sub() scanner.ProcessCompeleteScan("A1"))
+        Dim reports As List(Of ExecuteReport) = Nothing
+        Dim output = SapOutput(Sub() reports = scanner.ProcessCompeleteScan("B2"))
+        Assert.Contains("/app/con[0]/ses[0]/wnd[0]/usr/ctxtRMMG1-MATNR.text = ""B2""", output)
+        Assert.Contains("shell.doubleClickNode ""B2""", output)
+        Assert.DoesNotContain("INACTIVE", output)
+        Assert.Equal("%VALUE%", scripting.Scripts(0).ScriptCommands(1).Param(0))
+        Assert.Equal({"Material displayed", "M3:S800"}, {reports(0).CustomErrorMessage, reports(0).ErrorCode})
+    End Sub
+
+    <Fact>
+    Public Sub GuiScriptingListCopyKeepsTimeOutAndLogon()
+        Dim original As New clsGuiScripting With {.GuiScriptingName = "SapTests scripting", .TimeOut = 5, .SystemString = "DEV", .AutoLogin = True, .LoginName = "DEV", .LoginPassword = "pw"}
+        original.Scripts(0).ScriptCommands.Add(New clsGuiScripting.GuiScriptCommand(0, "wnd[0]", "sendVKey", "", {"0"}, 0, 0))
+        XmlObject(Of clsGuiScripting).Save(original)
+        Dim copies As New List(Of clsGuiScripting)
+        Try
+            Dim list = StartAndWaitFor(Of FormGuiScriptingList)(Sub() Application.Run(New FormGuiScriptingList))
+            Dim grid = Find(Of DataGridView)(list, "DataGridViewGuiScriptings")
+            ReadUntil(list, Function() grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) DirectCast(r.DataBoundItem, clsGuiScripting).GUID = original.GUID), Function(r) r IsNot Nothing).Selected = True
+            Click(list, "btnCopyScript")
+            Dim alter = WaitFor(Of FormGuiScriptingAlter)()
+            Click(alter, "ButtonSave")
+            WaitClosed(alter)
+            CloseForm(list)
+            copies = XmlObject(Of clsGuiScripting).LoadAll().FindAll(Function(x) x.GuiScriptingName = "SapTests scriptingN")
+            Assert.Equal({"5", "DEV", "True", "DEV", "pw", "0"}, {copies.Single().TimeOut.ToString, copies(0).SystemString, copies(0).AutoLogin.ToString, copies(0).LoginName, copies(0).LoginPassword, copies(0).Scripts(0).ScriptCommands(0).ParamString})
+        Finally
+            XmlObject(Of clsGuiScripting).Delete(original)
+            copies.ForEach(Sub(x) XmlObject(Of clsGuiScripting).Delete(x))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TransactionTriesEveryValidPatternAndHandlesTheMessageWithoutCmdExe()
+        SapStandIn.Command("reset")
+        SapStandIn.Command("screen SAPLMGMM 60")
+        SapStandIn.Command("sbar S M3 800 Material displayed")
+        Dim scripting As New clsGuiScripting With {.TimeOut = 1}
+        scripting.Scripts(0) = New clsGuiScripting.GuiScript With {.Active = True}
+        scripting.Scripts(0).ScriptCommands.Add(New clsGuiScripting.GuiScriptCommand(0, "wnd[0]/usr/ctxtRMMG1-MATNR", "text", "%VALUE%", {""}, 0, 0))
+        Dim transaction As New clsTransaction With {.TransactionType = clsTransaction.TransactionTypes.GuiScripting, .GuiScripting = scripting}
+        transaction.RegExValids.Add(New Regex("^X"))
+        transaction.RegExValids.Add(New Regex("^47"))
+        transaction.MessageHandlingList.Add(New clsTransaction.clsMassageHandling With {.MessageCode = "M3:S800", .GuiScriptProgram = "SAPLMGMM", .GuiScriptDynpro = "60", .CMDCommand = "echo %VALUE%", .ownMessage = "Material shown"})
+        ' The capture window's message list (GlobalModule is Friend).
+        Dim messages = DirectCast(GetType(FormTreeView).Assembly.GetType("ScanTX.GlobalModule").GetProperty("CaptureFormExceptionStrings").GetValue(Nothing), List(Of String))
+        messages.Clear()
+        Dim reports As List(Of ExecuteReport) = Nothing
+        SapOutput(Sub() reports = transaction.InterpretFullInput("4711", Nothing))
+        Assert.Equal({"Material displayed", "Material shown"}, {reports.Single().CustomErrorMessage, reports(0).ownMessage})
+        Assert.StartsWith("CMD-Command failed", messages.Single())
+        messages.Clear()
+    End Sub
+
+    <Fact>
+    Public Sub MessageHandlingKeepsItsFieldsWhenGetSapInfoIsCancelled()
+        SapStandIn.Command("reset")
+        SapStandIn.Command("session")
+        Dim dialog As New Dialog(Of FormTransactionMessageHandling)(Function() New FormTransactionMessageHandling().ShowDialog(New List(Of clsTransaction.clsMassageHandling) From {New clsTransaction.clsMassageHandling With {.MessageCode = "XY:E001", .GuiScriptProgram = "SAPLXY"}}))
+        Click(dialog.Form, "ButtonMessageCode")
+        Dim info = WaitFor(Of FormGetSapInfo)()
+        Click(info, "ButtonCancel")
+        Assert.Equal("No Sap Info selected.", CloseMessageBox())
+        Click(dialog.Form, "ButtonSave")
+        Dim handling = DirectCast(dialog.Result(), List(Of clsTransaction.clsMassageHandling)).Single()
+        Assert.Equal({"XY:E001", "SAPLXY"}, {handling.MessageCode, handling.GuiScriptProgram})
+        SapStandIn.Command("reset")
+    End Sub
+
+    <Fact>
+    Public Sub ParameterDialogTakesTheFocusedFieldOfTheChosenSapSession()
+        SapStandIn.Command("reset")
+        SapStandIn.Command("screen SAPLMGMM 60")
+        SapStandIn.Command("session")
+        Dim dialog As New Dialog(Of FormChooseSapGui)(Function() New FormParameterAlter().ShowDialog(Nothing, True))
+        OnForm(dialog.Form, Sub() Find(Of ListBox)(dialog.Form, "ListBoxSessions").SelectedIndex = 0)
+        Click(dialog.Form, "ButtonSelect")
+        Dim alter = WaitFor(Of FormParameterAlter)()
+        ' The SAP user clicks the field until the window, done loading, listens.
+        ReadUntil(alter, Function()
+                             SapStandIn.Command("focus wnd[0]/usr/ctxtRMMG1-MATNR 4711")
+                             Return Find(Of TextBox)(alter, "TextBoxValue").Text
+                         End Function, Function(x) x = "4711")
+        Click(alter, "ButtonSave")
+        Dim parameter = DirectCast(dialog.Result(), clsParameter)
+        Assert.Equal({"ctxtRMMG1-MATNR", "wnd[0]/usr/ctxtRMMG1-MATNR", "60", "SAPLMGMM"}, {parameter.ParameterName, parameter.Field, parameter.ParameterDynpro, parameter.ParameterProgram})
+        SapStandIn.Command("reset")
+    End Sub
+
+    <Fact>
+    Public Sub GuidedBatchInputConfigurationSavesEverythingLinkedAndTheMainWindowShowsIt()
+        Dim scannersBefore = XmlObject(Of clsScanner).LoadAll().Select(Function(x) x.GUID).ToList()
+        Dim main = StartAndWaitFor(Of FormTreeView)(Sub() Service1.Main())
+        OnForm(main, Sub() main.Controls.OfType(Of ToolStrip).Single().Items("ToolStripButtonGuidedConfiguration").PerformClick())
+        Dim guided = WaitFor(Of FormGuidedConfiguration)()
+        OnForm(guided, Sub() Find(Of ComboBox)(guided, "ComboBoxMethod").SelectedItem = "Batch Input")
+        Click(guided, "ButtonDefineSAPConfig")
+        Dim config = WaitFor(Of FormSapConfigAlter)()
+        For Each lField In {"RichTextBoxUser", "TextBoxPassword", "RichTextBoxClient", "RichTextBoxSystemNumber", "RichTextBoxApplicationServer", "RichTextBoxLanguage"}
+            OnForm(config, Sub() Find(Of Control)(config, lField).Text = "GUIDED")
+        Next
+        Click(config, "ButtonSave")
+        WaitClosed(config)
+        Click(guided, "ButtonDefineInput")
+        Dim batchInput = WaitFor(Of FormBatchInputAlter)()
+        OnForm(batchInput, Sub() Find(Of RichTextBox)(batchInput, "RichTextBoxTransactionCode").Text = "MM02")
+        Click(batchInput, "ButtonSave")
+        WaitClosed(batchInput)
+        Click(guided, "ButtonDefineRegEx")
+        Dim regEx = WaitFor(Of FormRegEx)()
+        OnForm(regEx, Sub() Find(Of Button)(regEx, "ButtonAddValidRegEx").PerformClick())
+        Click(regEx, "ButtonSave")
+        WaitClosed(regEx)
+        OnForm(guided, Sub() Find(Of ComboBox)(guided, "ComboBoxReceivingVia").SelectedItem = "Generic")
+        Click(guided, "ButtonFinish")
+        WaitClosed(guided)
+        Dim scanner = XmlObject(Of clsScanner).LoadAll().Single(Function(x) Not scannersBefore.Contains(x.GUID))
+        Dim transaction = scanner.Activities.Single().Transactions.Single()
+        Try
+            Dim names = ReadUntil(main, Function() Find(Of TreeView)(main, "TreeViewConfiguration").Nodes("Scanners").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList(), Function(x) x.Contains(scanner.ScannerName))
+            CloseForm(main)
+            Assert.Contains(scanner.ScannerName, names)
+            Assert.Equal({"Generic", "MM02", "GUIDED"}, {scanner.ScannerTypeString, transaction.BatchInput.TransactionCode, transaction.BatchInput.SapConfig.SUser})
+        Finally
+            XmlObject(Of Sap.SapConfig).Delete(transaction.BatchInput.SapConfig)
+            XmlObject(Of clsBatchInput).Delete(transaction.BatchInput)
+            XmlObject(Of clsTransaction).Delete(transaction)
+            XmlObject(Of clsActivity).Delete(scanner.Activities(0))
+            XmlObject(Of clsScanner).Delete(scanner)
+        End Try
+    End Sub
+End Class
+
+''' <summary>
+''' A dialog of the program run on its own STA thread as its caller runs it, and what it returned.
+''' </summary>
+Public Class Dialog(Of T As Form)
+    Public ReadOnly Form As T
+    Private _result As Object
+    Private ReadOnly _done As New ManualResetEvent(False)
+
+    Public Sub New(pShow As Func(Of Object))
+        Form = StartAndWaitFor(Of T)(Sub()
+                                         _result = pShow()
+                                         _done.Set()
+                                     End Sub)
+    End Sub
+
+    Public Function Result() As Object
+        Assert.True(_done.WaitOne(30000), GetType(T).Name & " did not close.")
+        Return _result
+    End Function
+End Class
+
+Public Module SapUI
+    ''' <summary>
+    ''' Clicks without waiting, since the click may open a modal dialog.
+    ''' </summary>
+    Public Sub Click(pForm As Form, pButton As String)
+        pForm.BeginInvoke(Sub() Find(Of Button)(pForm, pButton).PerformClick())
+    End Sub
+
+    Public Sub WaitClosed(pForm As Form)
+        Dim until = DateTime.Now.AddSeconds(30)
+        Do Until pForm.IsDisposed OrElse Not pForm.Visible OrElse DateTime.Now > until
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Waits for a MsgBox (a MessageBoxForm under Mono), closes it and returns its text.
+    ''' </summary>
+    Public Function CloseMessageBox() As String
+        Dim until = DateTime.Now.AddSeconds(30)
+        Do While DateTime.Now < until
+            Dim box As Form = Nothing
+            Try
+                box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
+            Catch ex As InvalidOperationException
+            End Try
+            If box IsNot Nothing Then
+                Dim text = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                box.Invoke(Sub() box.Close())
+                Return text
+            End If
+            Thread.Sleep(100)
+        Loop
+        Throw New TimeoutException("No message box opened.")
+    End Function
+
+    ''' <summary>
+    ''' What the SAP stand-ins print while pAction runs: each call that reached "SAP".
+    ''' </summary>
+    Public Function SapOutput(pAction As Action) As String
+        Dim writer As New IO.StringWriter
+        Dim previous = Console.Out
+        Console.SetOut(writer)
+        Try
+            pAction()
+        Finally
+            Console.SetOut(previous)
+        End Try
+        Return writer.ToString()
+    End Function
+End Module
