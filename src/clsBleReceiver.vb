@@ -206,7 +206,7 @@ Public Class clsBleReceiver
                 End Using
 
                 ' Make sure the first 2 bytes of the data section are an iBeacon prefix.
-                If readback(0) = &H2 And readback(1) = &H15 And readback.Length = 23 Then
+                If readback.Length = 23 AndAlso readback(0) = &H2 AndAlso readback(1) = &H15 Then
                     ' The layout is a 2-byte prefix, the UUID at 2 to 17, Major at 18, Minor at 20
                     ' and TxPower at 22, 23 bytes in all.
                     returnValue = New clsBeacon
