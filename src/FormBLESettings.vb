@@ -37,11 +37,14 @@ Public Class FormBLESettings
             If _canceled = False Then
 
                 Try
-                    ' CInt throws on empty or non-numeric text, so any bad entry falls back to
-                    ' pSettings.
-                    _settings.CompanyID = CInt(TextBoxCompanyID.Text)
-                    _settings.MinRssi = CInt(TextBoxMinRssi.Text)
-                    _settings.ClearTime = CInt(TextBoxClearTime.Text)
+                    ' CInt throws on empty or non-numeric text, so any bad entry leaves all three
+                    ' settings as they were.
+                    Dim companyID = CInt(TextBoxCompanyID.Text)
+                    Dim minRssi = CInt(TextBoxMinRssi.Text)
+                    Dim clearTime = CInt(TextBoxClearTime.Text)
+                    _settings.CompanyID = companyID
+                    _settings.MinRssi = minRssi
+                    _settings.ClearTime = clearTime
                 Catch ex As Exception
                     MsgBox("Incorrect entries. No changes will be saved.")
                     _settings = pSettings
@@ -100,13 +103,16 @@ Public Class FormBLESettings
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
 
         _canceled = True
+        Me.Close()
+
+    End Sub
+
+    Private Sub FormBLESettings_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         If Not IsNothing(BLEReceiver) Then
             If Not IsNothing(BLEReceiver.watcher) Then
                 StopWatcher()
             End If
         End If
-        Me.Close()
-
     End Sub
 
     Private Sub ButtonTestBleScanner_Click(sender As Object, e As EventArgs) Handles ButtonTestBleScanner.Click
