@@ -62,18 +62,27 @@ Public Class FormBeaconAlter
 
             If Not _canceled Then
                 Try
+                    ' Every value is parsed before the beacon is changed, so a bad entry leaves the
+                    ' caller's beacon as it was.
+                    Dim uuid = Guid.Parse(RichTextBoxUUID.Text)
+                    Dim major = CInt(RichTextBoxMajor.Text)
+                    Dim minor = CInt(RichTextBoxMinor.Text)
+                    Dim txPower = CInt(RichTextBoxTxPower.Text)
+                    ' Commas become dots before an invariant-culture parse, so "1,5" and "1.5"
+                    ' both give 1.5. This also accepts the rounded distance written back in a
+                    ' comma-decimal culture.
+                    Dim distance = Double.Parse(RichTextBoxDistance.Text.Replace(",", "."), CultureInfo.InvariantCulture)
+                    Dim rssi = CInt(RichTextBoxMinRssi.Text)
+                    Dim companyID = CInt(RichTextBoxCompanyID.Text)
                     With _beacon
-                        .UUID = Guid.Parse(RichTextBoxUUID.Text)
-                        .Major = CInt(RichTextBoxMajor.Text)
-                        .Minor = CInt(RichTextBoxMinor.Text)
-                        .TxPower = CInt(RichTextBoxTxPower.Text)
-                        ' Commas become dots before an invariant-culture parse, so "1,5" and "1.5"
-                        ' both give 1.5. This also accepts the rounded distance written back in a
-                        ' comma-decimal culture.
-                        .Distance = Double.Parse(RichTextBoxDistance.Text.Replace(",", "."), CultureInfo.InvariantCulture)
-                        .Rssi = CInt(RichTextBoxMinRssi.Text)
+                        .UUID = uuid
+                        .Major = major
+                        .Minor = minor
+                        .TxPower = txPower
+                        .Distance = distance
+                        .Rssi = rssi
                         .BeaconsName = RichTextBoxBeaconName.Text
-                        .CompanyID = CInt(RichTextBoxCompanyID.Text)
+                        .CompanyID = companyID
                         .Comment = RichTextBoxComment.Text
                     End With
                     ShowDialog = _beacon
