@@ -137,9 +137,9 @@ Public Class clsBleReceiver
                         Dim same = beaconsReceived.Where(Function(b) b.UUID = newBeacon.UUID And b.Major = newBeacon.Major And b.Minor = newBeacon.Minor).ToList()
                         If same.Any And same.Count > 0 Then
 
-                            ' With 3 earlier readings averaging 2.0 and a new 4.0, this gives (2.0
-                            ' + 4.0) / 4 = 1.5.
-                            newBeacon.Distance = (same.Average(Function(x) x.Distance) + newBeacon.Distance) / (same.Count + 1)
+                            ' The mean of the kept readings and the new one: with 3 earlier readings
+                            ' of 2.0 and a new 4.0, this gives (6.0 + 4.0) / 4 = 2.5.
+                            newBeacon.Distance = (same.Sum(Function(x) x.Distance) + newBeacon.Distance) / (same.Count + 1)
                         End If
                         ' Stored after the averaging, so the history keeps the adjusted distance.
                         beaconsReceived.Add(newBeacon)
