@@ -37,7 +37,7 @@ Module RegExCreator
     End Function
     Public Function GetRegExStringFromLimits(pMinimum As Integer, pMaximum As Integer) As String
         Dim myList As List(Of String) = SplitIntoParts(pMinimum, pMaximum)
-        Return "^" & ConvertListToRegEx(myList) & "$"
+        Return "^(?:" & ConvertListToRegEx(myList) & ")$"
     End Function
     ''' <summary>
     ''' Cuts the range into pieces whose digits can each be written as one character range, e.g. 234
