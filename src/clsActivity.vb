@@ -202,9 +202,10 @@ Public Class clsActivity
 
 
     ''' <summary>
-    ''' Builds one Hashtable of named values per script and runs the script with it.
+    ''' Builds one Hashtable of named values per script and runs the script with it. A barcode
+    ''' without a script gives an empty list.
     ''' </summary>
-    Private Function processCommandBarcode(ByVal pInput As String, commandBarcode As clsBarcode, ByRef SapInfoList As List(Of FormInput.SapInfos))
+    Private Function processCommandBarcode(ByVal pInput As String, commandBarcode As clsBarcode, ByRef SapInfoList As List(Of FormInput.SapInfos)) As List(Of ExecuteReport)
 
 
         Dim retReportList As New List(Of ExecuteReport)
@@ -284,6 +285,7 @@ Public Class clsActivity
             Return retReportList
 
         Next
+        Return retReportList
 
 
     End Function
