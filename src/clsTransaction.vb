@@ -322,9 +322,10 @@ Public Class clsTransaction
 
                 Return lErg
             End If
-
-            Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
         Next
+        If RegExValids.Count > 0 Then
+            Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
+        End If
 
         ' Reached when no valid pattern is configured.
         Return New List(Of ExecuteReport) From {ExecuteReport.RegExFailureReport("Invalid Scan", Nothing)}
