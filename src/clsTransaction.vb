@@ -332,6 +332,9 @@ Public Class clsTransaction
                 Return lErg
             End If
         Next
+        If RegExValids.Count > 0 Then
+            Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
+        End If
 
         If RegExValids.Count > 0 Then
             Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
