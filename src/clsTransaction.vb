@@ -336,10 +336,6 @@ Public Class clsTransaction
             Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
         End If
 
-        If RegExValids.Count > 0 Then
-            Return New List(Of ExecuteReport) From {ExecuteReport.GuiScriptingInfoReport($"{_transactionName}: No valid Validation Rule (RegExpression).", Nothing, Nothing, "", "")}
-        End If
-
         ' Reached when no valid pattern is configured.
         Return New List(Of ExecuteReport) From {ExecuteReport.RegExFailureReport("Invalid Scan", Nothing)}
     End Function
