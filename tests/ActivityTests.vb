@@ -1,69 +1,6 @@
 Imports System.Threading
 
 ''' <summary>
-''' Shows a dialog of the program on its own STA thread, as its caller does, and keeps what the
-''' dialog returns.
-''' </summary>
-Friend Class Dialog(Of TForm As Form)
-    Public ReadOnly Form As TForm
-    Private _result As Object
-    Private ReadOnly _done As New ManualResetEventSlim
-
-    Public Sub New(pShow As Func(Of Object))
-        Form = StartAndWaitFor(Of TForm)(Sub()
-                                             _result = pShow()
-                                             _done.Set()
-                                         End Sub)
-    End Sub
-
-    Public Function Result() As Object
-        Assert.True(_done.Wait(30000), GetType(TForm).Name & " did not close.")
-        Return _result
-    End Function
-End Class
-
-Friend Module Drive
-    ''' <summary>
-    ''' Clicks without waiting, because the click may open a modal dialog.
-    ''' </summary>
-    Public Sub Click(pForm As Form, pName As String)
-        pForm.BeginInvoke(Sub() Find(Of Button)(pForm, pName).PerformClick())
-    End Sub
-
-    Public Sub SetText(pForm As Form, pName As String, pText As String)
-        OnForm(pForm, Sub() Find(Of Control)(pForm, pName).Text = pText)
-    End Sub
-
-    ''' <summary>
-    ''' Selects the grid row bound to the object with pGuid, then clicks pButton.
-    ''' </summary>
-    Public Sub Pick(pForm As Form, pGrid As String, pGuid As Guid, pButton As String)
-        OnForm(pForm, Sub()
-                          Dim grid = Find(Of DataGridView)(pForm, pGrid)
-                          Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CObj(r.DataBoundItem).GUID = pGuid)
-                          grid.CurrentCell = row.Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index)
-                      End Sub)
-        Click(pForm, pButton)
-    End Sub
-
-    ''' <summary>
-    ''' Waits for a message box (a form under Mono) and closes it.
-    ''' </summary>
-    Public Sub CloseMessageBox()
-        Dim until = DateTime.Now.AddSeconds(20)
-        While DateTime.Now < until
-            Dim box = Application.OpenForms.Cast(Of Form)().ToList().FirstOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
-            If box IsNot Nothing AndAlso box.IsHandleCreated Then
-                CloseForm(box)
-                Return
-            End If
-            Thread.Sleep(100)
-        End While
-        Throw New TimeoutException("No message box opened.")
-    End Sub
-End Module
-
-''' <summary>
 ''' Activities, command barcodes and triggers decide what a scan runs.
 ''' </summary>
 Public Class ActivityTests

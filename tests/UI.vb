@@ -72,4 +72,78 @@ Public Module UI
     Public Sub CloseForm(pForm As Form)
         pForm.Invoke(Sub() pForm.Close())
     End Sub
+
+    ''' <summary>
+    ''' Clicks without waiting, since the click may open a modal dialog.
+    ''' </summary>
+    Public Sub Click(pForm As Form, pButton As String)
+        pForm.BeginInvoke(Sub() Find(Of Button)(pForm, pButton).PerformClick())
+    End Sub
+
+    Public Sub WaitClosed(pForm As Form)
+        Dim until = DateTime.Now.AddSeconds(30)
+        Do Until pForm.IsDisposed OrElse Not pForm.Visible OrElse DateTime.Now > until
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Waits for a MsgBox (a MessageBoxForm under Mono), closes it and returns its text.
+    ''' </summary>
+    Public Function CloseMessageBox() As String
+        Dim until = DateTime.Now.AddSeconds(30)
+        Do While DateTime.Now < until
+            Dim box As Form = Nothing
+            Try
+                box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
+            Catch ex As InvalidOperationException
+            End Try
+            If box IsNot Nothing Then
+                Dim text = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                box.Invoke(Sub() box.Close())
+                Return text
+            End If
+            Thread.Sleep(100)
+        Loop
+        Throw New TimeoutException("No message box opened.")
+    End Function
+
+    Public Sub SetText(pForm As Form, pName As String, pText As String)
+        OnForm(pForm, Sub() Find(Of Control)(pForm, pName).Text = pText)
+    End Sub
+
+    ''' <summary>
+    ''' Selects the grid row bound to the object with pGuid, then clicks pButton.
+    ''' </summary>
+    Public Sub Pick(pForm As Form, pGrid As String, pGuid As Guid, pButton As String)
+        OnForm(pForm, Sub()
+                          Dim grid = Find(Of DataGridView)(pForm, pGrid)
+                          Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CObj(r.DataBoundItem).GUID = pGuid)
+                          grid.CurrentCell = row.Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index)
+                      End Sub)
+        Click(pForm, pButton)
+    End Sub
+
 End Module
+
+''' <summary>
+''' A dialog of the program run on its own STA thread as its caller runs it, and what it returned.
+''' </summary>
+Public Class Dialog(Of T As Form)
+    Public ReadOnly Form As T
+    Private _result As Object
+    Private ReadOnly _done As New ManualResetEvent(False)
+
+    Public Sub New(pShow As Func(Of Object))
+        Form = StartAndWaitFor(Of T)(Sub()
+                                         _result = pShow()
+                                         _done.Set()
+                                     End Sub)
+    End Sub
+
+    Public Function Result() As Object
+        Assert.True(_done.WaitOne(30000), GetType(T).Name & " did not close.")
+        Return _result
+    End Function
+End Class
+

@@ -92,7 +92,7 @@ Public Class ValidationRuleTests
     ''' </summary>
     <Fact>
     Public Sub TransactionTriesEveryValidPatternAfterTheInvalidOnes()
-        Dim transaction As New clsTransaction With {.TransactionName = "T"}
+        Dim transaction As New clsTransaction With {.TransactionName = "T", .TransactionType = clsTransaction.TransactionTypes.PowerShell}
         Dim messages = Function(pScan As String) transaction.InterpretFullInput(pScan, Nothing).Select(Function(r) r.CustomErrorMessage).ToList()
         Assert.Equal({"Invalid Scan"}, messages("A1"))
 
