@@ -98,6 +98,7 @@ Public Class FormInput
         RemoveHandler WebBrowser1.GotFocus, AddressOf Me.WebBrowser1_GotFocus
     End Sub
     Private Sub FormInput_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        captureForm = Nothing
         CloseSocket()
     End Sub
 
@@ -229,7 +230,8 @@ Public Class FormInput
                 Dim bgwParam = New BGWStruct With {.scans = _pendingScans, .scanners = Me._scanners, .results = Me._results}
                 With Me.BackgroundWorker1
                     .WorkerSupportsCancellation = True
-                    .RunWorkerAsync(bgwParam)
+                    ' Timer2 may have started it already while a message above was shown.
+                    If Not .IsBusy Then .RunWorkerAsync(bgwParam)
                 End With
 
                 With BackgroundWorkerWindowChanged
@@ -387,12 +389,28 @@ Public Class FormInput
         StopSoapServer()
     End Sub
 
+    ''' <summary>
+    ''' Runs on the SOAP host's thread; the reports go to the list through Timer2 like keyboard scans.
+    ''' </summary>
     Public Function ProcessSOAPScan(pScan As String) As ExecuteReport
+        If Not Lizenz.Licensed Then
+            _soapCounter += 1
+            If (_soapCounter > maxCallsTest) Then
+                Dim limit As New ExecuteReport(False, ExecuteReport.ExecuteErrorType.Other, ExecuteReport.ErrorType2.ErrorM, "Test Licence: limit reached.")
+                _results.Add(New GlobalModule.ScanResult With {.TimeStamp = Now, .Message = limit})
+                Return limit
+            End If
+        End If
         For iScanner As Integer = 0 To _scanners.Count - 1
             If _scanners(iScanner).ScannerType = clsScanner.ScannerTypes.SOAP Then
-                Return _scanners(iScanner).ProcessCompeleteScan(pScan, SapInfoList).Item(0)
+                Me.Invoke(Sub() Me.ListBoxMessages.Items.Add("Received input (SOAP): " + pScan))
+                Dim scan As New Scan With {.mx = pScan, .ScannerType = clsScanner.ScannerTypes.SOAP, .TimeStamp = Now}
+                Dim reports = If(_scanners(iScanner).ProcessCompeleteScan(pScan, SapInfoList), New List(Of ExecuteReport))
+                reports.ForEach(Sub(report) _results.Add(New GlobalModule.ScanResult With {.Scan = scan, .TimeStamp = Now, .Message = report}))
+                Return reports.FirstOrDefault()
             End If
         Next
+        Return Nothing
     End Function
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
@@ -1368,11 +1386,11 @@ Public Class FormInput
                     If previousExecuteReport.ownMessage <> "" Then
                         If Me.ListBoxMessages.InvokeRequired Then
                             Me.ListBoxMessages.Invoke(Sub()
-                                                          Me.ListBoxMessages.Items.Add(localMessage)
+                                                          Me.ListBoxMessages.Items.Add(previousExecuteReport.ownMessage)
                                                           Me.ListBoxMessages.SelectedIndex = Me.ListBoxMessages.Items.Count - 1
                                                       End Sub)
                         Else
-                            Me.ListBoxMessages.Items.Add(localMessage)
+                            Me.ListBoxMessages.Items.Add(previousExecuteReport.ownMessage)
                             Me.ListBoxMessages.SelectedIndex = Me.ListBoxMessages.Items.Count - 1
                         End If
                     End If

@@ -188,8 +188,7 @@ Public Class FormPandaSettings
         SetBarcodeText(e.Barcode)
         AddLog(e.Barcode)
         _webServer.ReceiveParameter = e.Barcode
-        ' Every received barcode is answered with the "OK" set, so only rows whose Result is "OK"
-        ' stay active.
+        ' Every received barcode is answered with the "OK" set.
         SetAndSendParameters("OK", socket)
     End Sub
 
@@ -265,16 +264,6 @@ Public Class FormPandaSettings
 
     Private Sub SetAndSendParameters(pResult As String, pSocket As System.Net.Sockets.Socket)
 
-        ' ToList copied only the list, so these are the same objects as in
-        ' _settings.SendParameters. Every scan therefore rewrites their Active flags in the stored
-        ' settings too.
-        For Each parameter In _webServer.SendParameters
-            If parameter.Result = pResult Then
-                parameter.Active = True
-            Else
-                parameter.Active = False
-            End If
-        Next
         Dim xmlDocSendParameter = ModuleWebService.CreateXmlDocumentFromString(_webServer.SendParameters, pResult).InnerXml.ToString
         M_Socket.SendString(pSocket, xmlDocSendParameter)
     End Sub

@@ -868,12 +868,14 @@ Public Class FormProcessInput
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         ' Timer2 has no interval set, so it ticks at the default 100 ms and shows at most one
-        ' exception per tick.
+        ' result per tick.
         If _results.Count > 0 Then
             If Not IsNothing(_results(0).Message.Exception) Then
                 MsgBox(_results(0).Message.Exception)
-                _results.RemoveAt(0)
+            Else
+                ListBox1.Items.Add(_results(0).Message.CustomErrorMessage)
             End If
+            _results.RemoveAt(0)
         End If
     End Sub
 End Class

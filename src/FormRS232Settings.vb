@@ -28,11 +28,15 @@ Public Class FormRS232Settings
                 ComboBoxType.Text = .ScannerType
             End With
 
+            If TextBoxBaudRate.Text = "0" Then
+                TextBoxBaudRate.Text = "9600"
+            End If
             If ComboBoxDatabits.Text = "" Then
                 ComboBoxDatabits.Text = "8"
             End If
-            If ComboBoxStopBits.Text = "" Then
-                ComboBoxStopBits.Text = "2"
+            ' SerialPort refuses StopBits.None, the value of a new setting.
+            If ComboBoxStopBits.Text = "" OrElse ComboBoxStopBits.Text = "None" Then
+                ComboBoxStopBits.Text = "One"
             End If
 
             Dim aValidResponse As String = ""

@@ -224,6 +224,7 @@ Public Class FormScannerAlter
                         _canceled = False
                         Call SaveScanner()
                         Me.Close()
+                        Exit Sub
                     Else
                         Exit Sub
                     End If

@@ -55,7 +55,8 @@ Module GlobalModule
                 _soapServer = New ServiceModel.ServiceHost(GetType(DataService), baseUri)
                 Dim metadataBehavior = New ServiceMetadataBehavior()
                 metadataBehavior.HttpGetEnabled = True
-                metadataBehavior.MetadataExporter.PolicyVersion = PolicyVersion.Policy15
+                ' Late bound: Mono's MetadataExporter has no PolicyVersion.
+                If GetType(MetadataExporter).GetProperty("PolicyVersion") IsNot Nothing Then CObj(metadataBehavior.MetadataExporter).PolicyVersion = PolicyVersion.Policy15
 
                 _soapServer.Description.Behaviors.Add(metadataBehavior)
                 _soapServer.Open()
@@ -111,11 +112,15 @@ Module GlobalModule
         Return allResults
     End Function
     Private _savedScans As New List(Of Scan)
+    ''' <summary>
+    ''' Without a capture window, a SOAP scanner or a report, the answer is a failure report.
+    ''' </summary>
     Public Function ReceiveScan(pResult As Scan) As ExecuteReport
+        Dim report As ExecuteReport = Nothing
         If Not IsNothing(captureForm) Then
-            Return captureForm.ProcessSOAPScan(pResult.mx)
+            report = captureForm.ProcessSOAPScan(pResult.mx)
         End If
-        Return Nothing
+        Return If(report, New ExecuteReport(False, ExecuteReport.ExecuteErrorType.WebServiceExecuteFailure, ExecuteReport.ErrorType2.ErrorM, "No capture window with a SOAP scanner took the scan"))
     End Function
     Public Structure Scan
         Public Sender As String

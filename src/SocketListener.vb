@@ -168,7 +168,7 @@ Public Class SocketListener
     Public Sub [Stop]() Implements ModuleWebService.IDataListener.Stop
         ' Stoppen des Threads
         m_Running = False
-        m_ListenThread.Interrupt()
+        m_ListenThread?.Interrupt()
         Dispose()
     End Sub
 #End Region
@@ -199,10 +199,11 @@ Public Class SocketListener
                     Exit For
                 End If
             Next
-            Return m_Address
+            ' With no address in the gateway's network the listener takes loopback.
+            Return If(m_Address, IPAddress.Loopback)
         Catch ex As Exception
             Log(ex, "")
-            Return Nothing
+            Return IPAddress.Loopback
         End Try
     End Function
     Public Shared Function GetDefaultGateway() As IPAddress
