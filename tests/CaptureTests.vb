@@ -199,6 +199,27 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub TcpPortInUseIsReportedAndClosingDoesNotFault()
+        Dim phone = AddScanner("Capture phone", clsScanner.ScannerTypes.scanTXM)
+        phone.PandaSetting.Port = "6643"
+        XmlObject(Of clsScanner).Save(phone)
+        AddScanner("Capture keyboard", clsScanner.ScannerTypes.Generic)
+        Dim other As New TcpListener(IPAddress.Any, 6643)
+        other.Start()
+        Try
+            Dim capture = StartCapture(Sub()
+                                           Dim box = WaitForMessageBox()
+                                           Assert.StartsWith("Error: The Port is in use allready.", MessageText(box))
+                                           Answer(box, "OK")
+                                       End Sub)
+            Assert.Equal({"Capture keyboard"}, GridNames(capture))
+            CloseForm(capture)
+        Finally
+            other.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ZebraScanRunsActivitiesAndSendsRejectSequence()
         Dim zebra = AddScanner("Capture zebra", clsScanner.ScannerTypes.Zebra)
         zebra.ZebraSetting.SerialNumber = CoreScanner.CCoreScannerClass.SerialNumber
