@@ -118,9 +118,10 @@ Public Class FormTreeView
     End Sub
 
     Private Sub StartCapture()
-        Dim form As New FormInput
-        Me.Hide()
-        form.ShowDialog()
+        Using form As New FormInput
+            Me.Hide()
+            form.ShowDialog()
+        End Using
         Me.Show()
         RefreshTree()
     End Sub
