@@ -561,9 +561,9 @@ Public Class FormInput
                             rptObject = SapInfo
                         Else
                             If Not rptObject.ScreenNumber = SapInfo.ScreenNumber Or Not rptObject.Program = SapInfo.Program Or Not rptObject.MessageType = SapInfo.MessageType Then
-                                Exit For
-                            Else
                                 rptObject = SapInfo
+                            Else
+                                Exit For
                             End If
                         End If
 

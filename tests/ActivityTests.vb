@@ -77,4 +77,70 @@ Public Class ActivityTests
             XmlObject(Of clsScript).Delete(script)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TriggerTakesScreenFromSapInfoAndCancelKeepsIt()
+        SapStandIn.Command("reset")
+        SapStandIn.Command("screen SAPMV45A 100")
+        Try
+            Dim dialog As New Dialog(Of FormTriggerAlter)(Function() New FormTriggerAlter().ShowDialog(Nothing, True))
+            Click(dialog.Form, "ButtonMessage")
+            Dim screen = Function() OnForm(dialog.Form, Function() Find(Of RichTextBox)(dialog.Form, "RichTextBoxDynPro").Text & " " & Find(Of RichTextBox)(dialog.Form, "RichTextBoxProgram").Text)
+            Assert.Equal("100 SAPMV45A", ReadUntil(dialog.Form, screen, Function(t) t <> " "))
+
+            SapStandIn.Command("session")
+            Click(dialog.Form, "ButtonMessage")
+            Click(WaitFor(Of FormGetSapInfo)(), "ButtonCancel")
+            Assert.Equal("No Sap Info selected.", CloseMessageBox())
+            Assert.Equal("100 SAPMV45A", screen())
+            Click(dialog.Form, "ButtonCancel")
+            Assert.Null(dialog.Result())
+        Finally
+            SapStandIn.Command("reset")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The capture window's SAP GUI poller runs a trigger's script when screen, program and
+    ''' status-bar type match, once each time SAP GUI comes to that state.
+    ''' </summary>
+    <Fact>
+    Public Sub CapturePollerRunsTriggerScriptOncePerMatchingState()
+        Dim folder = TempFolder()
+        Dim ps1 = IO.Path.Combine(folder, "trigger.ps1")
+        IO.File.WriteAllText(ps1, "param([string]$PathToOutputFile)" & vbLf & "Add-Content -LiteralPath $PathToOutputFile -Value ran")
+        Dim script As New clsScript With {.PowerShellScriptName = "Poller test script", .PathToPowerShellScript = ps1, .PathToOutputFile = IO.Path.Combine(folder, "runs.txt")}
+        Dim trigger As New clsTrigger With {.TriggerName = "Poller test trigger", .TriggerDynpro = "100", .TriggerProgram = "SAPMV45A", .TriggerType = clsTrigger.TriggerTypes.Error_}
+        trigger.PowershellScripts.Add(script)
+        Dim activity As New clsActivity With {.ActivityName = "Poller test activity"}
+        activity.Triggers.Add(trigger)
+        Dim scanner As New clsScanner With {.ScannerName = "Poller test", .ScannerType = clsScanner.ScannerTypes.Generic, .Active = True}
+        scanner.Activities.Add(activity)
+        XmlObject(Of clsScript).Save(script)
+        XmlObject(Of clsTrigger).Save(trigger)
+        XmlObject(Of clsActivity).Save(activity)
+        XmlObject(Of clsScanner).Save(scanner)
+        SapStandIn.Command("reset")
+        SapStandIn.Command("screen SAPMV45A 100")
+        SapStandIn.Command("sbar E V1 001 Order blocked")
+        Dim runs = Function() If(IO.File.Exists(script.PathToOutputFile), IO.File.ReadAllLines(script.PathToOutputFile).Length, 0)
+        Try
+            Dim capture = StartAndWaitFor(Of FormInput)(Sub() Call New FormInput().ShowDialog())
+            WaitUntil(Function() runs() > 0)
+            Thread.Sleep(3000)
+            Assert.Equal(1, runs())
+            SapStandIn.Command("screen SAPMV45A 200")
+            Thread.Sleep(1000)
+            SapStandIn.Command("screen SAPMV45A 100")
+            WaitUntil(Function() runs() > 1)
+            CloseForm(capture)
+            Assert.Equal(2, runs())
+        Finally
+            SapStandIn.Command("reset")
+            XmlObject(Of clsScanner).Delete(scanner)
+            XmlObject(Of clsActivity).Delete(activity)
+            XmlObject(Of clsTrigger).Delete(trigger)
+            XmlObject(Of clsScript).Delete(script)
+        End Try
+    End Sub
 End Class

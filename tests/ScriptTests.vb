@@ -11,19 +11,6 @@ Imports System.Threading.Tasks
 ''' editor.
 ''' </summary>
 Public Class ScriptTests
-    Private Shared Function TempFolder() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "ScanTX-test-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
-    Private Shared Sub WaitUntil(pDone As Func(Of Boolean), Optional pTimeoutSeconds As Integer = 60)
-        Dim until = DateTime.Now.AddSeconds(pTimeoutSeconds)
-        While Not pDone() AndAlso DateTime.Now < until
-            Thread.Sleep(200)
-        End While
-    End Sub
-
     <Fact>
     Public Sub ScansOnTransactionAndCommandBarcodeRunPowerShellScripts()
         Dim folder = TempFolder()

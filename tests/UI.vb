@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Threading
 
 ' Forms, ports and the store are shared by the whole run, so tests run one at a time.
@@ -122,6 +123,19 @@ Public Module UI
                           grid.CurrentCell = row.Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index)
                       End Sub)
         Click(pForm, pButton)
+    End Sub
+
+    Public Function TempFolder() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "ScanTX-test-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Public Sub WaitUntil(pDone As Func(Of Boolean), Optional pTimeoutSeconds As Integer = 60)
+        Dim until = DateTime.Now.AddSeconds(pTimeoutSeconds)
+        While Not pDone() AndAlso DateTime.Now < until
+            Thread.Sleep(200)
+        End While
     End Sub
 
 End Module
