@@ -315,8 +315,7 @@ Public MustInherit Class XmlObject(Of T)
             Dim x As XmlObject(Of T) = CTypeDynamic(pObjects(i), GetType(XmlObject(Of T)))
             success.Add(XmlObject(Of T).Delete(x.GUID))
         Next
-        success.IndexOf(False)
-        Return True
+        Return Not success.Contains(False)
     End Function
 
     ''' <summary>
@@ -331,7 +330,7 @@ Public MustInherit Class XmlObject(Of T)
             Dim myObject As T = XmlObject(Of T).Load(New Guid(name))
             If Not IsNothing(myObject) Then success.Add(XmlObject(Of T).Delete(myObject))
         Next
-        If success.Find(Function(x) x = False) Then
+        If success.Contains(False) Then
             Return False
         Else
             Return True
