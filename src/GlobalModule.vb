@@ -55,7 +55,8 @@ Module GlobalModule
                 _soapServer = New ServiceModel.ServiceHost(GetType(DataService), baseUri)
                 Dim metadataBehavior = New ServiceMetadataBehavior()
                 metadataBehavior.HttpGetEnabled = True
-                metadataBehavior.MetadataExporter.PolicyVersion = PolicyVersion.Policy15
+                ' Late bound: Mono's MetadataExporter has no PolicyVersion.
+                If GetType(MetadataExporter).GetProperty("PolicyVersion") IsNot Nothing Then CObj(metadataBehavior.MetadataExporter).PolicyVersion = PolicyVersion.Policy15
 
                 _soapServer.Description.Behaviors.Add(metadataBehavior)
                 _soapServer.Open()
@@ -264,8 +265,8 @@ Module GlobalModule
             Dim indexPointerSecond = InStr(12 + indexPointer, res, "%")
 
             Dim memoryParameterName As String
-            If indexPointer > 0 And indexPointerSecond - indexPointer > 12 Then
-                memoryParameterName = substr(res, 10 + indexPointer, indexPointerSecond - indexPointer - 12)
+            If indexPointer > 0 And indexPointerSecond - indexPointer > 11 Then
+                memoryParameterName = substr(res, 10 + indexPointer, indexPointerSecond - indexPointer - 11)
                 Dim parameterValue As String = ""
                 For Each item As clsParameter In parameters
                     If item.ParameterName = memoryParameterName Then
