@@ -4,7 +4,7 @@ Public Class FormItemSelect
     Private returnItem As Object
 
     Public Function ShowDialog(pDisabledItems As List(Of Object), pItem As Object) As Object
-        Dim lList As List(Of Object) = pItem.LoadAll()
+        Dim lList As List(Of Object) = CType(pItem.LoadAll(), IEnumerable).Cast(Of Object)().ToList()
         For Each lItem In pDisabledItems
             ' Bound late on GUID, removing every loaded record that matches a disabled item,
             ' duplicates included.
@@ -19,7 +19,7 @@ Public Class FormItemSelect
     End Function
 
     Public Function Show(pDisabledItems As List(Of Object), pItem As Object) As Object
-        Dim lList As List(Of Object) = pItem.LoadAll()
+        Dim lList As List(Of Object) = CType(pItem.LoadAll(), IEnumerable).Cast(Of Object)().ToList()
         For Each lItem In pDisabledItems
             lList.RemoveAll(Function(x) x.GUID = lItem.GUID)
         Next
