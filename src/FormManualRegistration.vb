@@ -1,7 +1,9 @@
 Public Class FormManualRegistration
     Private Sub btnCheck_Click(sender As Object, e As EventArgs) Handles btnCheck.Click
-        ' Keep the current key so a failed check can put it back.
+        ' Keep the current key, customer and company so a failed check can put them back.
         Dim backup =  Settings.Response
+        Dim backupCostumer = Settings.Costumer
+        Dim backupCompany = Settings.Company
         Settings.Costumer = txtKunde.Text
         Settings.Response = txtLicenceKey.Text
         If chkCompany.Checked = True Then
@@ -18,6 +20,8 @@ Public Class FormManualRegistration
         Else
             MsgBox("Activation failed!", MsgBoxStyle.Critical)
             Settings.Response = backup
+            Settings.Costumer = backupCostumer
+            Settings.Company = backupCompany
             ' Initialize runs again after the restore, so licence state is rebuilt with the
             ' previous key in Settings.
             Lizenz.Initialize()

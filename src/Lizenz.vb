@@ -217,6 +217,7 @@ Public Module Lizenz
         Dim tIn16 As BigInteger = BigInteger.Abs(BigInteger.Parse(test2, NumberStyles.HexNumber))
 
         If response Is Nothing OrElse response.Length < 9 Then
+            _isvalid = False
         ElseIf response.Substring(0, 8) = test2.Substring(0, 8) Then
             _isvalid = True
             Dim rec As BigInteger = BigInteger.Parse(response, NumberStyles.HexNumber)
