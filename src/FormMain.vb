@@ -65,6 +65,10 @@ Public Class FormMain
         ' Uses the key kept by the last Save click, so the records listed match those from that
         ' click.
         Dim activity As clsActivity = XmlObject(Of clsActivity).Load(gui)
+        If IsNothing(activity) Then
+            MsgBox("No activity saved yet.")
+            Exit Sub
+        End If
 
         For t As Integer = 0 To activity.Transactions.Count - 1
             MsgBox(activity(t).TransactionName & ";" & activity(t).TransactionType.ToString)
