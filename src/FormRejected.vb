@@ -18,10 +18,13 @@ Public Class FormRejected
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub FormRejected_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' A dialog only hides on closing. A dialog hidden instead of closed keeps its owner (the
+        ' capture window) from closing under Mono.
+        If Me.Modal Then Exit Sub
         ' Closing is cancelled so this instance survives and can be shown again.
         e.Cancel = True
         Me.Hide()

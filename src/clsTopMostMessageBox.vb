@@ -12,7 +12,7 @@ Public Class clsTopMostMessageBox
             .StartPosition = FormStartPosition.Manual
         }
         Dim rect As Rectangle = SystemInformation.VirtualScreen
-        topmostForm.Location = New Point(rect.Bottom + 10, rect.Right + 10)
+        topmostForm.Location = New Point(rect.Right + 10, rect.Bottom + 10)
         topmostForm.Show()
         ' Make this form the active form and make it TopMost
         topmostForm.Focus()
