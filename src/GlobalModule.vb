@@ -269,8 +269,8 @@ Module GlobalModule
             Dim indexPointerSecond = InStr(12 + indexPointer, res, "%")
 
             Dim memoryParameterName As String
-            If indexPointer > 0 And indexPointerSecond - indexPointer > 12 Then
-                memoryParameterName = substr(res, 10 + indexPointer, indexPointerSecond - indexPointer - 12)
+            If indexPointer > 0 And indexPointerSecond - indexPointer > 11 Then
+                memoryParameterName = substr(res, 10 + indexPointer, indexPointerSecond - indexPointer - 11)
                 Dim parameterValue As String = ""
                 For Each item As clsParameter In parameters
                     If item.ParameterName = memoryParameterName Then
