@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' Helpers of the core tests: the main window, clicks that open modal dialogs, message boxes and
-''' a restart of the lazily loaded settings and config parameters.
+''' Helpers of the core tests: the main window, clicks that open modal dialogs and a restart of
+''' the lazily loaded settings and config parameters.
 ''' </summary>
 Public Module CoreUI
     Public Function StartMain() As FormTreeView
@@ -35,26 +35,6 @@ Public Module CoreUI
         pControl.BeginInvoke(Sub() method.Invoke(pControl, {pArgs}))
     End Sub
 
-    Public Function WaitForForm(pType As Type, Optional pTimeoutSeconds As Integer = 30) As Form
-        Dim until = DateTime.Now.AddSeconds(pTimeoutSeconds)
-        While DateTime.Now < until
-            Dim found = OpenFormsNow().FirstOrDefault(Function(f) f.GetType() Is pType AndAlso f.IsHandleCreated AndAlso f.Visible)
-            If found IsNot Nothing Then Return found
-            Thread.Sleep(100)
-        End While
-        Throw New TimeoutException("No " & pType.Name & " opened.")
-    End Function
-
-    ''' <summary>
-    ''' Waits for the next MsgBox (a MessageBoxForm under Mono), closes it and returns its text.
-    ''' </summary>
-    Public Function CloseMessageBox(Optional pTimeoutSeconds As Integer = 30) As String
-        Dim box = WaitForForm(GetType(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic), pTimeoutSeconds)
-        Dim text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-        CloseForm(box)
-        Return text
-    End Function
-
     ''' <summary>
     ''' Forgets the loaded settings and config parameters, so the next read loads them from the
     ''' store as a new start of the program does.
@@ -64,12 +44,4 @@ Public Module CoreUI
             GetType(FormTreeView).Assembly.GetType("ScanTX.GlobalModule").GetField(field, BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
         Next
     End Sub
-
-    Private Function OpenFormsNow() As List(Of Form)
-        Try
-            Return Application.OpenForms.Cast(Of Form)().ToList()
-        Catch ex As InvalidOperationException
-            Return New List(Of Form)
-        End Try
-    End Function
 End Module

@@ -29,6 +29,19 @@ Public Module UI
         Throw New TimeoutException("No " & GetType(T).Name & " opened.")
     End Function
 
+    ''' <summary>
+    ''' Waits for a form of exactly the type pType.
+    ''' </summary>
+    Public Function WaitForForm(pType As Type, Optional pTimeoutSeconds As Integer = 30) As Form
+        Dim until = DateTime.Now.AddSeconds(pTimeoutSeconds)
+        While DateTime.Now < until
+            Dim found = OpenForms().FirstOrDefault(Function(f) f.GetType() Is pType AndAlso f.IsHandleCreated AndAlso f.Visible)
+            If found IsNot Nothing Then Return found
+            Thread.Sleep(100)
+        End While
+        Throw New TimeoutException("No " & pType.Name & " opened.")
+    End Function
+
     Private Function OpenForms() As List(Of Form)
         Try
             Return Application.OpenForms.Cast(Of Form)().ToList()
