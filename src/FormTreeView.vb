@@ -61,19 +61,19 @@ Public Class FormTreeView
         Dim typeNode As TreeNode = If(IsNothing(pNode.Parent), pNode, pNode.Parent)
         Select Case typeNode.Name
             Case "SAP Configs"
-                Dim form As New FormSapConfigList
+                Dim form As New FormSapConfigList With {.Owner = Me}
                 AddHandler form.ItemChanged, AddressOf List_ItemChanged
                 form.Show()
             Case "GUI Scriptings"
-                Dim form As New FormGuiScriptingList
+                Dim form As New FormGuiScriptingList With {.Owner = Me}
                 AddHandler form.ItemChanged, AddressOf List_ItemChanged
                 form.Show()
             Case "Config Parameters"
-                Dim form As New FormConfigPList
+                Dim form As New FormConfigPList With {.Owner = Me}
                 AddHandler form.ItemChanged, AddressOf List_ItemChanged
                 form.Show()
             Case Else
-                Dim form As New FormItemList
+                Dim form As New FormItemList With {.Owner = Me}
                 AddHandler form.ItemChanged, AddressOf List_ItemChanged
                 form.Show(NewItemOfType(typeNode.Name), typeNode.Name, LoadLists())
         End Select
@@ -131,13 +131,13 @@ Public Class FormTreeView
     End Sub
 
     Private Sub ToolStripButtonGuidedConfiguration_Click(sender As Object, e As EventArgs) Handles ToolStripButtonGuidedConfiguration.Click
-        Dim form As New FormGuidedConfiguration
+        Dim form As New FormGuidedConfiguration With {.Owner = Me}
         AddHandler form.ItemChanged, AddressOf List_ItemChanged
         form.Show()
     End Sub
 
     Private Sub ToolStripButtonDeveloper_Click(sender As Object, e As EventArgs) Handles ToolStripButtonDeveloper.Click
-        Dim form As New FormMain
+        Dim form As New FormMain With {.Owner = Me}
         form.Show()
     End Sub
 
