@@ -19,7 +19,7 @@ Public Class FormBatchInputAlter
     ''' </summary>
     Public Overloads Function ShowDialog(pBatchInput As clsBatchInput, Optional pNew As Boolean = False) As clsBatchInput
         _batchInput = If(pBatchInput, New clsBatchInput)
-        If String.IsNullOrEmpty(_batchInput.BatchInputName) Then _batchInput.BatchInputName = SetNewName()
+        If String.IsNullOrEmpty(_batchInput.BatchInputName) Then _batchInput.BatchInputName = NextName("BatchInput", XmlObject(Of clsBatchInput).LoadAll().Select(Function(x) x.BatchInputName))
         _sapConfig = _batchInput.SapConfig
         RichTextBoxBatchInputName.Text = _batchInput.BatchInputName
         RichTextBoxTransactionCode.Text = _batchInput.TransactionCode
@@ -121,13 +121,4 @@ Public Class FormBatchInputAlter
         _canceled = True
         Me.Close()
     End Sub
-
-    Private Function SetNewName() As String
-        Dim lBatchInputs As List(Of clsBatchInput) = XmlObject(Of clsBatchInput).LoadAll()
-        Dim lCount As Integer = 1
-        Do While lBatchInputs.Any(Function(x) x.BatchInputName = "BatchInput" & lCount)
-            lCount += 1
-        Loop
-        Return "BatchInput" & lCount
-    End Function
 End Class

@@ -18,7 +18,7 @@ Public Class FormGuiScriptingAlter
     ''' </summary>
     Public Overloads Function ShowDialog(pGuiScripting As clsGuiScripting, Optional pNew As Boolean = False) As clsGuiScripting
         _guiScripting = If(pGuiScripting, New clsGuiScripting)
-        If String.IsNullOrEmpty(_guiScripting.GuiScriptingName) Then _guiScripting.GuiScriptingName = SetNewName()
+        If String.IsNullOrEmpty(_guiScripting.GuiScriptingName) Then _guiScripting.GuiScriptingName = NextName("GuiScripting", XmlObject(Of clsGuiScripting).LoadAll().Select(Function(x) x.GuiScriptingName))
         RichTextBoxGuiScriptingName.Text = _guiScripting.GuiScriptingName
         RichTextBoxTimeOut.Text = _guiScripting.TimeOut
         CheckBoxAutoLogin.Checked = _guiScripting.AutoLogin
@@ -227,13 +227,4 @@ Public Class FormGuiScriptingAlter
         _canceled = True
         Me.Close()
     End Sub
-
-    Private Function SetNewName() As String
-        Dim lGuiScriptings As List(Of clsGuiScripting) = XmlObject(Of clsGuiScripting).LoadAll()
-        Dim lCount As Integer = 1
-        Do While lGuiScriptings.Any(Function(x) x.GuiScriptingName = "GuiScripting" & lCount)
-            lCount += 1
-        Loop
-        Return "GuiScripting" & lCount
-    End Function
 End Class

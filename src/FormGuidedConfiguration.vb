@@ -219,18 +219,6 @@ Public Class FormGuidedConfiguration
         RaiseEvent ItemChanged(Me, EventArgs.Empty)
     End Sub
 
-    ''' <summary>
-    ''' The first of pBase1, pBase2, ... that no stored object is named, as the Batch Input branch
-    ''' names them.
-    ''' </summary>
-    Private Function NextName(pBase As String, pNames As IEnumerable(Of String)) As String
-        Dim lCount As Integer = 1
-        Do While pNames.Contains(pBase & lCount)
-            lCount += 1
-        Loop
-        Return pBase & lCount
-    End Function
-
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxReceivingVia.SelectedIndexChanged
         ComboBoxReceivingVia.BackColor = Color.LightGreen
         ' Focus moves to Finish so the next keypress does not change the selection again.

@@ -368,4 +368,15 @@ Module GlobalModule
     End Function
 
 
+    ''' <summary>
+    ''' The first of pBase1, pBase2, ... that is none of pNames: the name of a new object, such as
+    ''' "Transaction2" when "Transaction1" is stored.
+    ''' </summary>
+    Public Function NextName(pBase As String, pNames As IEnumerable(Of String)) As String
+        Dim lCount As Integer = 1
+        Do While pNames.Contains(pBase & lCount)
+            lCount += 1
+        Loop
+        Return pBase & lCount
+    End Function
 End Module
