@@ -51,41 +51,13 @@ Public Class CaptureTests
     ''' Main window, toolbar "Start Capture": the capture window opens as its dialog.
     ''' </summary>
     Private Function StartCapture(Optional pWhileLoading As Action = Nothing) As FormInput
-        _main = StartAndWaitFor(Of FormTreeView)(Sub() Service1.Main())
-        _main.BeginInvoke(Sub() ToolStripItem(_main, "ToolStripButtonStartCapture").PerformClick())
+        _main = StartMain()
+        ClickLater(_main, _main.ToolStripButtonStartCapture)
         pWhileLoading?.Invoke()
         Dim capture = WaitFor(Of FormInput)()
         ' Load binds the grid after it has opened the channels.
         ReadUntil(capture, Function() Find(Of DataGridView)(capture, "DataGridView1").DataSource, Function(x) x IsNot Nothing)
         Return capture
-    End Function
-
-    ''' <summary>
-    ''' A message box open on any thread (a Form under Mono), or Nothing after pSeconds.
-    ''' </summary>
-    Private Shared Function WaitForMessageBox(Optional pSeconds As Double = 30) As Form
-        Dim until = DateTime.Now.AddSeconds(pSeconds)
-        Do
-            Try
-                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
-                If box IsNot Nothing Then Return box
-            Catch ex As InvalidOperationException
-            End Try
-            Threading.Thread.Sleep(100)
-        Loop While DateTime.Now < until
-        Return Nothing
-    End Function
-
-    Private Shared Function MessageText(pBox As Form) As String
-        Return CStr(pBox.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pBox))
-    End Function
-
-    Private Shared Sub Answer(pBox As Form, pButton As String)
-        OnForm(pBox, Sub() pBox.Controls.OfType(Of Button)().First(Function(b) b.Text = pButton).PerformClick())
-    End Sub
-
-    Private Shared Function ToolStripItem(pForm As Form, pName As String) As ToolStripItem
-        Return pForm.Controls.OfType(Of ToolStrip)().First().Items(pName)
     End Function
 
     Private Shared Function WaitForLine(pForm As Form, pListName As String, pLine As String) As List(Of String)
@@ -148,8 +120,8 @@ Public Class CaptureTests
 
     <Fact>
     Public Sub SoapWithoutCaptureWindowGetsFailureAnswer()
-        _main = StartAndWaitFor(Of FormTreeView)(Sub() Service1.Main())
-        OnForm(_main, Sub() ToolStripItem(_main, "ToolStripButtonDeveloper").PerformClick())
+        _main = StartMain()
+        OnForm(_main, Sub() _main.ToolStripButtonDeveloper.PerformClick())
         Dim developer = WaitFor(Of FormMain)()
         OnForm(developer, Sub() Find(Of Button)(developer, "ButtonStartSoapSever").PerformClick())
         Try
@@ -290,8 +262,8 @@ Public Class CaptureTests
     <Fact>
     Public Sub TestInputWindowShowsEveryResult()
         AddScanner("Capture keyboard", clsScanner.ScannerTypes.Generic)
-        _main = StartAndWaitFor(Of FormTreeView)(Sub() Service1.Main())
-        OnForm(_main, Sub() ToolStripItem(_main, "ToolStripButtonDeveloper").PerformClick())
+        _main = StartMain()
+        OnForm(_main, Sub() _main.ToolStripButtonDeveloper.PerformClick())
         Dim developer = WaitFor(Of FormMain)()
         developer.BeginInvoke(Sub() Find(Of Button)(developer, "ButtonTestInput").PerformClick())
         Dim test = WaitFor(Of FormProcessInput)()

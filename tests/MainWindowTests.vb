@@ -7,7 +7,7 @@ Public Class MainWindowTests
         Dim scanner As New clsScanner With {.ScannerName = "Main window test scanner"}
         XmlObject(Of clsScanner).Save(scanner)
         Try
-            Dim main = StartAndWaitFor(Of FormTreeView)(Sub() Service1.Main())
+            Dim main = StartMain()
             Dim names = ReadUntil(main, Function() Find(Of TreeView)(main, "TreeViewConfiguration").Nodes("Scanners").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList(),
                                   Function(x) x.Count > 0)
             CloseForm(main)

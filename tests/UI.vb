@@ -102,24 +102,35 @@ Public Module UI
     End Sub
 
     ''' <summary>
-    ''' Waits for a MsgBox (a MessageBoxForm under Mono), closes it and returns its text.
+    ''' A MsgBox open on any thread (a MessageBoxForm under Mono), or Nothing after pSeconds.
+    ''' </summary>
+    Public Function WaitForMessageBox(Optional pSeconds As Double = 30) As Form
+        Dim until = DateTime.Now.AddSeconds(pSeconds)
+        Do
+            Dim box = OpenForms().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
+            If box IsNot Nothing Then Return box
+            Thread.Sleep(100)
+        Loop While DateTime.Now < until
+        Return Nothing
+    End Function
+
+    Public Function MessageText(pBox As Form) As String
+        Return CStr(pBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pBox))
+    End Function
+
+    Public Sub Answer(pBox As Form, pButton As String)
+        OnForm(pBox, Sub() pBox.Controls.OfType(Of Button)().First(Function(b) b.Text = pButton).PerformClick())
+    End Sub
+
+    ''' <summary>
+    ''' Waits for a MsgBox, closes it and returns its text.
     ''' </summary>
     Public Function CloseMessageBox() As String
-        Dim until = DateTime.Now.AddSeconds(30)
-        Do While DateTime.Now < until
-            Dim box As Form = Nothing
-            Try
-                box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
-            Catch ex As InvalidOperationException
-            End Try
-            If box IsNot Nothing Then
-                Dim text = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
-                box.Invoke(Sub() box.Close())
-                Return text
-            End If
-            Thread.Sleep(100)
-        Loop
-        Throw New TimeoutException("No message box opened.")
+        Dim box = WaitForMessageBox()
+        If box Is Nothing Then Throw New TimeoutException("No message box opened.")
+        Dim text = MessageText(box)
+        CloseForm(box)
+        Return text
     End Function
 
     Public Sub SetText(pForm As Form, pName As String, pText As String)
