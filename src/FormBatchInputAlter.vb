@@ -48,10 +48,19 @@ Public Class FormBatchInputAlter
     End Sub
 
     ''' <summary>
-    ''' The grid edits _instructions itself; rows added in the grid go into it.
+    ''' The grid holds its rows itself (Mono's DataGridView fails on rows typed into a bound list);
+    ''' Save reads them back into _instructions.
     ''' </summary>
     Private Sub ShowInstructions()
-        DataGridViewInstructions.DataSource = New ComponentModel.BindingList(Of clsBatchInputInstructions)(_instructions)
+        DataGridViewInstructions.Rows.Clear()
+        If DataGridViewInstructions.Columns.Count = 0 Then
+            For Each lName In {"Program", "Dynpro", "Dynbegin", "Fnam", "Fval", "Offset", "Length"}
+                DataGridViewInstructions.Columns.Add(lName, lName)
+            Next
+        End If
+        For Each lRow In _instructions
+            DataGridViewInstructions.Rows.Add(lRow.Program, lRow.Dynpro, lRow.Dynbegin, lRow.Fnam, lRow.Fval, lRow.Offset, lRow.Length)
+        Next
         DataGridViewInstructions.AutoResizeColumns()
     End Sub
 
@@ -110,8 +119,13 @@ Public Class FormBatchInputAlter
 
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
         DataGridViewInstructions.EndEdit()
-        ' The grid's new-row line can leave an empty row behind.
-        _instructions.RemoveAll(Function(x) String.IsNullOrEmpty(x.Program & x.Dynpro & x.Dynbegin & x.Fnam & x.Fval))
+        _instructions.Clear()
+        For Each lRow As DataGridViewRow In DataGridViewInstructions.Rows
+            Dim lCells = lRow.Cells
+            ' The grid's new-row line and rows left empty are no instructions.
+            If lRow.IsNewRow OrElse String.IsNullOrEmpty(lCells(0).Value & lCells(1).Value & lCells(2).Value & lCells(3).Value & lCells(4).Value) Then Continue For
+            _instructions.Add(New clsBatchInputInstructions(lCells(0).Value, lCells(1).Value, lCells(2).Value, lCells(3).Value, lCells(4).Value, Val(lCells(5).Value), Val(lCells(6).Value)))
+        Next
         RaiseEvent ItemChanged(Me, EventArgs.Empty)
         _canceled = False
         Me.Close()

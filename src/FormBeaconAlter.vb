@@ -162,11 +162,6 @@ Public Class FormBeaconAlter
 
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         _canceled = True
-        If Not IsNothing(BLEReceiver) Then
-            If Not IsNothing(BLEReceiver.watcher) Then
-                StopWatcher()
-            End If
-        End If
         Me.Close()
     End Sub
 
@@ -196,11 +191,6 @@ Public Class FormBeaconAlter
         ' after the dialog returns.
         RaiseEvent ItemChanged(Me, EventArgs.Empty)
         _canceled = False
-        If Not IsNothing(BLEReceiver) Then
-            If Not IsNothing(BLEReceiver.watcher) Then
-                StopWatcher()
-            End If
-        End If
         Me.Close()
     End Sub
     Private Sub ButtonSelect_Click(sender As Object, e As EventArgs) Handles ButtonSelect.Click
@@ -280,6 +270,14 @@ Public Class FormBeaconAlter
             RefreshItems()
         End If
     End Sub
+    Private Sub FormBeaconAlter_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If Not IsNothing(BLEReceiver) Then
+            If Not IsNothing(BLEReceiver.watcher) Then
+                StopWatcher()
+            End If
+        End If
+    End Sub
+
     Private Sub StopWatcher()
         RemoveHandler BLEReceiver.watcher.Received, AddressOf BLEReceiver.OnAdvertisementReceived
         RemoveHandler BLEReceiver.watcher.Stopped, AddressOf BLEReceiver.OnAdvertisementWatcherStopped

@@ -436,7 +436,7 @@ Public Class FormInput
 
         Dim savedScans As List(Of Scan) = GlobalModule.GetSavedScans()
         _soapCounter += savedScans.Count
-        If Not Lizenz.Licensed And (_soapCounter > maxCallsTest) Then
+        If savedScans.Count > 0 AndAlso Not Lizenz.Licensed And (_soapCounter > maxCallsTest) Then
             MsgBox("Test Licence: limit reached.")
         Else
             Me._pendingScans.AddRange(savedScans)

@@ -301,6 +301,7 @@ Partial Public Class FormSymbolScanner
     End Sub
 
     Private Sub LinkLabelTestActionHelp_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabelTestActionHelp.LinkClicked
+        If formActionHelp.IsDisposed Then formActionHelp = New FormZebraScannerActionHelp
         formActionHelp.Show()
 
     End Sub

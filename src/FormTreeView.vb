@@ -11,6 +11,8 @@ Public Class FormTreeView
     End Sub
 
     Private Sub FormTreeView_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        ' Auto-start runs once: Me.Show() after capture raises Shown again under Mono.
+        RemoveHandler MyBase.Shown, AddressOf FormTreeView_Shown
         If Settings.AutoStartCaptureMode Then StartCapture()
     End Sub
 
@@ -59,7 +61,19 @@ Public Class FormTreeView
     ''' </summary>
     Private Sub OpenList(pNode As TreeNode)
         Dim typeNode As TreeNode = If(IsNothing(pNode.Parent), pNode, pNode.Parent)
+        If typeNode.Name = "Parameters" AndAlso pNode IsNot typeNode Then
+            ' A parameter's node lists the parameters of its SAP screen.
+            Dim param As clsParameter = XmlObject(Of clsParameter).LoadAll()(pNode.Index)
+            Dim paramForm As New FormParameterChosedList With {.Owner = Me}
+            AddHandler paramForm.ItemChanged, AddressOf List_ItemChanged
+            paramForm.Show(param.ParameterDynpro & " " & param.ParameterProgram)
+            Return
+        End If
         Select Case typeNode.Name
+            Case "Batch Inputs"
+                Dim form As New FormBatchInputList With {.Owner = Me}
+                AddHandler form.ItemChanged, AddressOf List_ItemChanged
+                form.Show()
             Case "SAP Configs"
                 Dim form As New FormSapConfigList With {.Owner = Me}
                 AddHandler form.ItemChanged, AddressOf List_ItemChanged

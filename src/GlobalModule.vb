@@ -283,7 +283,7 @@ Module GlobalModule
 #Region "%SCAN:REGEX%"
             indexPointer = InStr(res, "%SCAN:REGEX%")
             indexPointerSecond = InStr(13 + indexPointer, res, "%REGEX%")
-            If indexPointer > 0 And indexPointerSecond - indexPointer > 13 Then
+            If indexPointer > 0 And indexPointerSecond - indexPointer > 12 Then
                 Dim regexExpression As String
                 Dim replaceString As String
                 regexExpression = substr(res, indexPointer + 11, indexPointerSecond - (indexPointer + 12))
@@ -298,7 +298,7 @@ Module GlobalModule
             indexPointer = InStr(res, "%SCAN:REGEX:")
             indexPointerSecond = InStr(13 + indexPointer, res, "%REGEX%")
             indexPointerThird = InStr(13 + indexPointer, res, "%")
-            If indexPointer > 0 And indexPointerSecond - indexPointer > 15 Then
+            If indexPointer > 0 And indexPointerSecond - indexPointer > 14 Then
                 Dim FdNumInString As Integer
                 Dim regexExpression As String
                 Dim replaceString As String

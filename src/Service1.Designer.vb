@@ -29,6 +29,8 @@ Partial Class Service1
 
          ServicesToRun = New System.ServiceProcess.ServiceBase() {New Service1}
       If Environment.UserInteractive OrElse Type.GetType("Mono.Runtime") IsNot Nothing Then
+         ' Under Mono an unhandled exception in a window ends the message loop: show it and go on, as Windows does.
+         If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler Application.ThreadException, Sub(sender, e) MsgBox(e.Exception.Message)
          Dim _Form As New FormTreeView
          _Form.ShowDialog()
       Else

@@ -229,9 +229,10 @@ End Module
 ''' State and output of the SAP stand-ins. Each line a run writes is one call that reached "SAP".
 ''' Command lines (from tests, from the environment variable SAP_STANDIN separated by ";", or from
 ''' standard input when it is redirected) act as the SAP user:
-''' "screen PROGRAM NUMBER", "focus ID [TEXT]", "sbar TYPE ID NUMBER [TEXT]", "session" (one more
-''' session on the first connection), "logon USER PASSWORD CLIENT SYSNR SERVER LANGUAGE" (the SAP
-''' Logon entry the interactive logon answers with), "reset".
+''' "screen PROGRAM NUMBER", "focus ID [TEXT]", "sbar TYPE ID NUMBER [TEXT]", "message TYPE ID
+''' NUMBER [V1 [V2 [V3 [V4]]]]" (one more message a batch input answers with; "message" alone clears
+''' them), "session" (one more session on the first connection), "logon USER PASSWORD CLIENT SYSNR
+''' SERVER LANGUAGE" (the SAP Logon entry the interactive logon answers with), "reset".
 ''' </summary>
 Public Class SapStandIn
     Private Shared ReadOnly _lock As New Object
@@ -309,6 +310,8 @@ Public Class SapStandIn
                 bar.MessageId = words(2)
                 bar.MessageNumber = words(3)
                 bar.Type(rest(4))
+            Case "message"
+                If words.Length < 4 Then SAPFunctionsOCX.SAPFunction.Messages.Clear() Else SAPFunctionsOCX.SAPFunction.Messages.Add(words.Skip(1).Take(7).ToArray())
             Case "session"
                 DirectCast(Application.Children(0), SAPFEWSELib.GuiConnection).AddSession()
             Case "logon"
@@ -320,6 +323,7 @@ Public Class SapStandIn
                     _repeats = 0
                 End SyncLock
                 SAPFunctionsOCX.Connection.LogonEntry = Nothing
+                SAPFunctionsOCX.SAPFunction.Messages.Clear()
         End Select
     End Sub
 End Class

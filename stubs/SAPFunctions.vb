@@ -87,6 +87,12 @@ Namespace SAPFunctionsOCX
         Private ReadOnly _exports As New Dictionary(Of String, Parameter)
         Private ReadOnly _tables As New Dictionary(Of String, Table)
 
+        ''' <summary>
+        ''' The messages CALL_TRANSACTION_FROM_TABLE answers with, set by the SAP user (SapStandIn
+        ''' "message"): type, id, number and up to four variables each.
+        ''' </summary>
+        Public Shared ReadOnly Messages As New List(Of String())
+
         Public Property Exception As String = ""
 
         Friend Sub New(pName As String, pConnection As Connection)
@@ -106,7 +112,7 @@ Namespace SAPFunctionsOCX
 
         ''' <summary>
         ''' CALL_TRANSACTION_FROM_TABLE runs I_TCODE with the T_BDCDATA rows and answers through
-        ''' T_BDCMESSAGES; no rows there means success.
+        ''' T_BDCMESSAGES with the messages set; no rows there means success.
         ''' </summary>
         Public Function [Call]() As Boolean
             Exception = If(_connection.LoggedOn, "", "NOT_LOGGED_ON")
@@ -117,6 +123,13 @@ Namespace SAPFunctionsOCX
                     SapStandIn.Print("  T_BDCDATA " & i & ": " & String.Join(" ", {"PROGRAM", "DYNPRO", "DYNBEGIN", "FNAM", "FVAL"}.Select(Function(f) f & "=" & CStr(data.Rows(i).Value(f)))))
                 Next
                 Tables("T_BDCMESSAGES").Refresh()
+                For Each lMessage In Messages
+                    Dim row As Row = Tables("T_BDCMESSAGES").Rows.Add()
+                    For f As Integer = 0 To lMessage.Length - 1
+                        row.Value({"MSGTYP", "MSGID", "MSGNR", "MSGV1", "MSGV2", "MSGV3", "MSGV4"}(f)) = lMessage(f)
+                    Next
+                    SapStandIn.Print("  T_BDCMESSAGES: " & String.Join(" ", lMessage))
+                Next
             End If
             SapStandIn.Print("  -> " & (Exception = "") & If(Exception = "", "", " " & Exception))
             Return Exception = ""

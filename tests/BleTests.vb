@@ -100,6 +100,17 @@ Public Class BleTests
         Assert.Equal(Uuid, beacon.UUID.ToString())
     End Sub
 
+    <Fact>
+    Public Sub BeaconAlterStopsItsWatcherWhenClosedWithTheWindow()
+        Dim dialog As New Dialog(Of FormBeaconAlter)(Function() New FormBeaconAlter().ShowDialog(Nothing, True))
+        Dim receiver As clsBleReceiver = GetType(FormBeaconAlter).GetField("BLEReceiver", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog.Form)
+        Dim stopped = False
+        AddHandler receiver.watcher.Stopped, Sub(pWatcher, pArgs) stopped = True
+        CloseForm(dialog.Form)
+        Assert.Null(dialog.Result())
+        Assert.True(stopped)
+    End Sub
+
     ''' <summary>
     ''' The capture window, opened as Start Capture opens it, runs a BLE point of a BLE scanner's
     ''' activity when its whitelisted beacon comes nearer than the point's distance, once per period.

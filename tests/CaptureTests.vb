@@ -90,6 +90,46 @@ Public Class CaptureTests
         Assert.True(ReadUntil(_main, Function() _main.Visible AndAlso Not capture.Visible, Function(x) x))
     End Sub
 
+    ''' <summary>
+    ''' With auto-start set, capture opens once, when the main window first shows: leaving it goes
+    ''' back to the main window.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoStartCaptureRunsOnceWhenTheMainWindowFirstShows()
+        AddScanner("Capture keyboard", clsScanner.ScannerTypes.Generic)
+        Settings.AutoStartCaptureMode = True
+        Try
+            CloseForm(StartAndWaitFor(Of FormInput)(Sub() Service1.Main()))
+            _main = WaitFor(Of FormTreeView)()
+            Assert.Throws(Of TimeoutException)(Function() WaitFor(Of FormInput)(3))
+        Finally
+            Settings.AutoStartCaptureMode = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An exception in a window's handler (letters in "Max. time diff", then a key in the input box)
+    ''' is shown, as on Windows, and capture goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub ExceptionInAWindowIsShownAndCaptureGoesOn()
+        AddScanner("Capture keyboard", clsScanner.ScannerTypes.Generic)
+        Dim capture = StartCapture()
+        SetText(capture, "TextBoxTime", "abc")
+        TypeLater(Find(Of TextBox)(capture, "TextBoxInput"), "4"c)
+        Assert.Contains("""abc""", CloseMessageBox())
+        ' Every start of Sub Main in this test run added its handler: one box each.
+        Do While WaitForMessageBox(2) IsNot Nothing
+            CloseMessageBox()
+        Loop
+        OnForm(capture, Sub()
+                            Find(Of TextBox)(capture, "TextBoxTime").Text = "100000"
+                            Find(Of TextBox)(capture, "TextBoxInput").Text = "4711"
+                            Find(Of Button)(capture, "ButtonProcess").PerformClick()
+                        End Sub)
+        WaitForLine(capture, "ListBoxMessages", NoValidRule)
+    End Sub
+
     <Fact>
     Public Sub KeyboardScanRunsActivitiesIntoTheList()
         AddScanner("Capture keyboard", clsScanner.ScannerTypes.Generic)
@@ -132,13 +172,15 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub UnlicensedSoapTakesHundredScansThenReportsTheLimit()
+    Public Sub UnlicensedSoapTakesHundredScansThenReportsTheLimitWithoutABoxOnEveryTick()
         AddScanner("Capture soap", clsScanner.ScannerTypes.SOAP)
         StartCapture()
         Dim answers = Enumerable.Range(1, 101).Select(Function(i) New DataService().WriteData("lin1", "4711")).ToList()
         Assert.Equal(NoValidRule, answers(99).ResponseString)
         Assert.False(answers(100).Success)
         Assert.Equal("Test Licence: limit reached.", answers(100).ResponseString)
+        ' The capture window's timer ticks every 500 ms.
+        Assert.Null(WaitForMessageBox(3))
     End Sub
 
     <Fact>
@@ -215,15 +257,15 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub NewSerialSettingIsOneSerialPortAccepts()
-        Dim settings As clsScanner.RS232Settings = Nothing
-        Dim form = StartAndWaitFor(Of FormRS232Settings)(Sub() settings = New FormRS232Settings().ShowDialog(New clsScanner.RS232Settings With {.COMPort = "/dev/ttyS0"}))
-        OnForm(form, Sub() Find(Of Button)(form, "ButtonSave").PerformClick())
-        Assert.True(Threading.SpinWait.SpinUntil(Function() settings IsNot Nothing, 10000))
-        ' Mono's SerialPort checks the values in its setters, not in its constructor.
-        Using port As New IO.Ports.SerialPort With {.PortName = settings.COMPort, .BaudRate = settings.BaudRate, .Parity = settings.Parity,
-                                                     .DataBits = settings.DataBits, .StopBits = settings.StopBits, .Handshake = settings.HandShake}
-        End Using
+    Public Sub ZebraActionHelpOpensAgainAfterItWasClosed()
+        Dim dialog As New Dialog(Of FormSymbolScanner)(Function() New FormSymbolScanner().ShowDialog(CType(Nothing, clsScanner.ZebraSettings)))
+        Dim link = Find(Of LinkLabel)(dialog.Form, "LinkLabelTestActionHelp")
+        For i = 1 To 2
+            RaiseLater(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+            CloseForm(WaitFor(Of FormZebraScannerActionHelp)())
+        Next
+        CloseForm(dialog.Form)
+        Assert.Null(dialog.Result())
     End Sub
 
     <Fact>

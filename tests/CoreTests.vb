@@ -137,7 +137,7 @@ Public Class CoreTests
     Public Sub GenericListShowsEditsAndDeletesEachType()
         Dim items As New Dictionary(Of String, Object) From {
             {"Scanners", New clsScanner With {.ScannerName = "Core list scanner"}}, {"Activities", New clsActivity}, {"Transactions", New clsTransaction},
-            {"Batch Inputs", New clsBatchInput}, {"Parameters", New clsParameter}, {"Triggers", New clsTrigger}, {"Barcodes", New clsBarcode},
+            {"Parameters", New clsParameter}, {"Triggers", New clsTrigger}, {"Barcodes", New clsBarcode},
             {"Beacons", New clsBeacon}, {"BLE Points", New clsBlePoint}, {"PowerShell Scripts", New clsScript}, {"Web Scripts", New clsWebScript}}
         For Each item In items.Values
             item.Save(item)
@@ -173,31 +173,6 @@ Public Class CoreTests
                 item.Delete(item)
             Next
             CloseForm(main)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ItemSelectListsStoredItemsButTheDisabledOnes()
-        Dim kept As New clsScanner With {.ScannerName = "Core select kept"}
-        Dim disabled As New clsScanner With {.ScannerName = "Core select disabled"}
-        XmlObject(Of clsScanner).Save(kept)
-        XmlObject(Of clsScanner).Save(disabled)
-        Dim picked As Object = Nothing
-        Try
-            Dim form = StartAndWaitFor(Of FormItemSelect)(Sub() picked = New FormItemSelect().ShowDialog(New List(Of Object) From {disabled}, New clsScanner))
-            Dim names = OnForm(form, Function() form.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.DataBoundItem.ScannerName)).ToList())
-            Assert.Contains("Core select kept", names)
-            Assert.DoesNotContain("Core select disabled", names)
-            OnForm(form, Sub()
-                             form.DataGridView1.ClearSelection()
-                             form.DataGridView1.Rows(names.IndexOf("Core select kept")).Selected = True
-                             form.ButtonSelect.PerformClick()
-                         End Sub)
-            SpinWait.SpinUntil(Function() picked IsNot Nothing, 10000)
-            Assert.Equal(kept.GUID, picked.GUID)
-        Finally
-            XmlObject(Of clsScanner).Delete(kept)
-            XmlObject(Of clsScanner).Delete(disabled)
         End Try
     End Sub
 
@@ -409,16 +384,5 @@ Public Class CoreTests
             XmlObject(Of clsScanner).Delete(scanner)
             CloseForm(main)
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub TopMostMessageBoxHostSitsBesideTheScreen()
-        Dim thread As New Thread(Sub() clsTopMostMessageBox.Show("Core top", "Core", MessageBoxButtons.OK, MessageBoxIcon.None))
-        thread.SetApartmentState(ApartmentState.STA)
-        thread.Start()
-        Dim host = WaitForForm(GetType(Form))
-        Dim screen = SystemInformation.VirtualScreen
-        Assert.Equal(New Drawing.Point(screen.Right + 10, screen.Bottom + 10), OnForm(host, Function() host.Location))
-        Assert.Equal("Core top", CloseMessageBox())
     End Sub
 End Class

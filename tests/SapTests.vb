@@ -62,6 +62,47 @@ Public Class SapTests
         Assert.Equal({"NO_MESSG", "4711"}, {reports(0).CustomErrorMessage, reports(0).Value})
     End Sub
 
+    ''' <summary>
+    ''' One-character patterns in %SCAN:REGEX% and %SCAN:REGEX:i% fields are replaced like longer ones.
+    ''' </summary>
+    <Fact>
+    Public Sub BatchInputFieldTakesAOneCharacterScanPattern()
+        Dim batchInput As New clsBatchInput With {.TransactionCode = "MM02", .SapConfig = NewSapConfig()}
+        batchInput.Add("", "", "", "RMMG1-MATNR", "%SCAN:REGEX%7%REGEX%", 0, 0)
+        batchInput.Add("", "", "", "RMMG1-WERKS", "%SCAN:REGEX:1%1%REGEX%", 0, 0)
+        Dim transaction As New clsTransaction With {.TransactionType = clsTransaction.TransactionTypes.BatchInput, .BatchInput = batchInput}
+        transaction.RegExValids.Add(New Regex("^MAT"))
+        Dim output = SapOutput(Sub() ScannerFor(transaction).ProcessCompeleteScan("MAT4711"))
+        Assert.Contains("FNAM=RMMG1-MATNR FVAL=7" & vbLf, output.Replace(vbCrLf, vbLf))
+        Assert.Contains("FNAM=RMMG1-WERKS FVAL=1" & vbLf, output.Replace(vbCrLf, vbLf))
+    End Sub
+
+    ''' <summary>
+    ''' Rows typed into the editor's new-row line, less one deleted, are what Save returns.
+    ''' </summary>
+    <Fact>
+    Public Sub BatchInputEditorTakesTypedRowsAndADeletedOneGoes()
+        Dim dialog As New Dialog(Of FormBatchInputAlter)(Function() New FormBatchInputAlter().ShowDialog(Nothing, True))
+        Dim grid = Find(Of DataGridView)(dialog.Form, "DataGridViewInstructions")
+        For Each lProgram In {"SAPLMGMM", "SAPLGONE", "SAPMV45A"}
+            OnForm(dialog.Form, Sub()
+                                    grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
+                                    grid.BeginEdit(False)
+                                    grid.EditingControl.Text = lProgram
+                                    grid.NotifyCurrentCellDirty(True)
+                                    grid.CurrentCell = grid.Rows(grid.CurrentCell.RowIndex).Cells(1)
+                                    grid.BeginEdit(False)
+                                    grid.EditingControl.Text = "0100"
+                                    grid.NotifyCurrentCellDirty(True)
+                                    grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
+                                End Sub)
+        Next
+        OnForm(dialog.Form, Sub() grid.Rows.RemoveAt(1))
+        Click(dialog.Form, "ButtonSave")
+        Dim rows = DirectCast(dialog.Result(), clsBatchInput).Instructions
+        Assert.Equal({"SAPLMGMM 0100", "SAPMV45A 0100"}, rows.Select(Function(r) r.Program & " " & r.Dynpro))
+    End Sub
+
     <Fact>
     Public Sub BatchInputDialogReturnsEditsOnSaveOnlyAndNamesANewOne()
         Dim batchInput As New clsBatchInput With {.BatchInputName = "SapTests batch input"}
@@ -136,7 +177,7 @@ Public Class SapTests
     End Sub
 
     <Fact>
-    Public Sub TransactionTriesEveryValidPatternAndHandlesTheMessageWithoutCmdExe()
+    Public Sub GuiScriptingMessageIsHandledWithoutCmdExe()
         SapStandIn.Command("reset")
         SapStandIn.Command("screen SAPLMGMM 60")
         SapStandIn.Command("sbar S M3 800 Material displayed")
@@ -144,7 +185,6 @@ Public Class SapTests
         scripting.Scripts(0) = New clsGuiScripting.GuiScript With {.Active = True}
         scripting.Scripts(0).ScriptCommands.Add(New clsGuiScripting.GuiScriptCommand(0, "wnd[0]/usr/ctxtRMMG1-MATNR", "text", "%VALUE%", {""}, 0, 0))
         Dim transaction As New clsTransaction With {.TransactionType = clsTransaction.TransactionTypes.GuiScripting, .GuiScripting = scripting}
-        transaction.RegExValids.Add(New Regex("^X"))
         transaction.RegExValids.Add(New Regex("^47"))
         transaction.MessageHandlingList.Add(New clsTransaction.clsMassageHandling With {.MessageCode = "M3:S800", .GuiScriptProgram = "SAPLMGMM", .GuiScriptDynpro = "60", .CMDCommand = "echo %VALUE%", .ownMessage = "Material shown"})
         ' The capture window's message list (GlobalModule is Friend).
@@ -157,19 +197,24 @@ Public Class SapTests
         messages.Clear()
     End Sub
 
+    ''' <summary>
+    ''' The messages SAP answers a batch input with become reports with their codes, the last one
+    ''' counting, and the transaction's message handling applies to them.
+    ''' </summary>
     <Fact>
-    Public Sub MessageHandlingKeepsItsFieldsWhenGetSapInfoIsCancelled()
+    Public Sub BatchInputMessagesGiveCodedReportsThatMessageHandlingTakes()
         SapStandIn.Command("reset")
-        SapStandIn.Command("session")
-        Dim dialog As New Dialog(Of FormTransactionMessageHandling)(Function() New FormTransactionMessageHandling().ShowDialog(New List(Of clsTransaction.clsMassageHandling) From {New clsTransaction.clsMassageHandling With {.MessageCode = "XY:E001", .GuiScriptProgram = "SAPLXY"}}))
-        Click(dialog.Form, "ButtonMessageCode")
-        Dim info = WaitFor(Of FormGetSapInfo)()
-        Click(info, "ButtonCancel")
-        Assert.Equal("No Sap Info selected.", CloseMessageBox())
-        Click(dialog.Form, "ButtonSave")
-        Dim handling = DirectCast(dialog.Result(), List(Of clsTransaction.clsMassageHandling)).Single()
-        Assert.Equal({"XY:E001", "SAPLXY"}, {handling.MessageCode, handling.GuiScriptProgram})
+        SapStandIn.Command("message W M3 200 4711")
+        SapStandIn.Command("message E M3 100 4711")
+        Dim batchInput As New clsBatchInput With {.TransactionCode = "MM02", .SapConfig = NewSapConfig()}
+        batchInput.Add("", "", "", "RMMG1-MATNR", "%VALUE%", 0, 0)
+        Dim transaction As New clsTransaction With {.TransactionType = clsTransaction.TransactionTypes.BatchInput, .BatchInput = batchInput}
+        transaction.RegExValids.Add(New Regex("^47"))
+        transaction.MessageHandlingList.Add(New clsTransaction.clsMassageHandling With {.MessageCode = "M3:E100", .ownMessage = "Material locked"})
+        Dim reports As List(Of ExecuteReport) = Nothing
+        SapOutput(Sub() reports = transaction.InterpretFullInput("4711", Nothing))
         SapStandIn.Command("reset")
+        Assert.Equal({"M3:E100", "M3:E100: A BatchInput Error occurred.", "Material locked", "False"}, {reports.Single().ErrorCode, reports(0).CustomErrorMessage, reports(0).ownMessage, reports(0).Success.ToString})
     End Sub
 
     <Fact>

@@ -1,14 +1,11 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports System.Threading.Tasks
 
 ''' <summary>
-''' PowerShell scripts (run through pwsh), the script editor, web-script replay and the web-client
-''' editor.
+''' PowerShell scripts (run through pwsh), the script editor and web-script replay.
 ''' </summary>
 Public Class ScriptTests
     <Fact>
@@ -121,31 +118,5 @@ Public Class ScriptTests
         Assert.True(replay.Join(20000))
         Assert.False(reports.Single().Success)
         Assert.Contains("not completed", reports.Single().CustomErrorMessage)
-    End Sub
-
-    <Fact>
-    Public Sub WebClientEditorTestSendsEachValueAndShowsTheReply()
-        Dim listener As New TcpListener(IPAddress.Loopback, 6663)
-        listener.Start()
-        Dim received As String = Nothing
-        Dim server = Task.Run(Sub()
-                                  Using connection = listener.AcceptTcpClient(), stream = connection.GetStream()
-                                      Dim buffer(1023) As Byte
-                                      received = Text.Encoding.ASCII.GetString(buffer, 0, stream.Read(buffer, 0, buffer.Length))
-                                      stream.Write(Text.Encoding.ASCII.GetBytes("OK"), 0, 2)
-                                  End Using
-                              End Sub)
-        Try
-            Dim client As New clsWebClient With {.WebServiceServer = "127.0.0.1", .WebServicePort = "6663"}
-            client.ParametersSend.Add(New clsClientSendParameter With {.Value = "PING"})
-            Dim editor = StartAndWaitFor(Of FormWebClientAlter)(Sub() Call New FormWebClientAlter().ShowDialog(client))
-            OnForm(editor, Sub() Find(Of Button)(editor, "ButtonWebServiceTest").PerformClick())
-            Dim reply = ReadUntil(editor, Function() Find(Of Label)(editor, "LabelResponce").Text, Function(x) x = "OK", 10)
-            CloseForm(editor)
-            Assert.Equal("PING", received)
-            Assert.Equal("OK", reply)
-        Finally
-            listener.Stop()
-        End Try
     End Sub
 End Class

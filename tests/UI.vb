@@ -149,6 +149,18 @@ Public Module UI
         Click(pForm, pButton)
     End Sub
 
+    ''' <summary>
+    ''' Sends a typed character to the control as a window message, the way a key reaches it, so
+    ''' what its handlers throw takes the path of a real key. Does not wait.
+    ''' </summary>
+    Public Sub TypeLater(pControl As Control, pChar As Char)
+        Dim xplatUI = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msgType = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim send = xplatUI.GetMethod("SendMessage", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {GetType(IntPtr), msgType, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        ' &H102 is WM_CHAR.
+        pControl.BeginInvoke(Sub() send.Invoke(Nothing, {pControl.Handle, [Enum].ToObject(msgType, &H102), New IntPtr(AscW(pChar)), IntPtr.Zero}))
+    End Sub
+
     Public Function TempFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "ScanTX-test-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
