@@ -60,6 +60,17 @@ Public Class CaptureTests
         Return capture
     End Function
 
+    ''' <summary>
+    ''' Types a scan into a capture or test-input window's box and processes it, with time to spare.
+    ''' </summary>
+    Private Shared Sub ScanByKeyboard(pForm As Form, pScan As String)
+        OnForm(pForm, Sub()
+                          Find(Of TextBox)(pForm, "TextBoxTime").Text = "100000"
+                          Find(Of TextBox)(pForm, "TextBoxInput").Text = pScan
+                          Find(Of Button)(pForm, "ButtonProcess").PerformClick()
+                      End Sub)
+    End Sub
+
     Private Shared Function WaitForLine(pForm As Form, pListName As String, pLine As String) As List(Of String)
         Return ReadUntil(pForm, Function() Find(Of ListBox)(pForm, pListName).Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToList(),
                          Function(x) x.Contains(pLine))
@@ -122,11 +133,7 @@ Public Class CaptureTests
         Do While WaitForMessageBox(2) IsNot Nothing
             CloseMessageBox()
         Loop
-        OnForm(capture, Sub()
-                            Find(Of TextBox)(capture, "TextBoxTime").Text = "100000"
-                            Find(Of TextBox)(capture, "TextBoxInput").Text = "4711"
-                            Find(Of Button)(capture, "ButtonProcess").PerformClick()
-                        End Sub)
+        ScanByKeyboard(capture, "4711")
         WaitForLine(capture, "ListBoxMessages", NoValidRule)
     End Sub
 
@@ -134,11 +141,7 @@ Public Class CaptureTests
     Public Sub KeyboardScanRunsActivitiesIntoTheList()
         AddScanner("Capture keyboard", clsScanner.ScannerTypes.Generic)
         Dim capture = StartCapture()
-        OnForm(capture, Sub()
-                            Find(Of TextBox)(capture, "TextBoxTime").Text = "100000"
-                            Find(Of TextBox)(capture, "TextBoxInput").Text = "4711"
-                            Find(Of Button)(capture, "ButtonProcess").PerformClick()
-                        End Sub)
+        ScanByKeyboard(capture, "4711")
         Dim lines = WaitForLine(capture, "ListBoxMessages", NoValidRule)
         Assert.Equal({"Received input: 4711", NoValidRule}, lines.Skip(lines.IndexOf("Received input: 4711")))
     End Sub
@@ -310,11 +313,7 @@ Public Class CaptureTests
         developer.BeginInvoke(Sub() Find(Of Button)(developer, "ButtonTestInput").PerformClick())
         Dim test = WaitFor(Of FormProcessInput)()
         For Each scan In {"4711", "9123"}
-            OnForm(test, Sub()
-                             Find(Of TextBox)(test, "TextBoxTime").Text = "100000"
-                             Find(Of TextBox)(test, "TextBoxInput").Text = scan
-                             Find(Of Button)(test, "ButtonProcess").PerformClick()
-                         End Sub)
+            ScanByKeyboard(test, scan)
         Next
         Assert.Contains(NoValidRule, WaitForLine(test, "ListBox1", "Invalid BatchInput"))
     End Sub

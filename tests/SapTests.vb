@@ -84,16 +84,17 @@ Public Class SapTests
     Public Sub BatchInputEditorTakesTypedRowsAndADeletedOneGoes()
         Dim dialog As New Dialog(Of FormBatchInputAlter)(Function() New FormBatchInputAlter().ShowDialog(Nothing, True))
         Dim grid = Find(Of DataGridView)(dialog.Form, "DataGridViewInstructions")
+        Dim typeCell = Sub(pRow As Integer, pColumn As Integer, pText As String)
+                           grid.CurrentCell = grid.Rows(pRow).Cells(pColumn)
+                           grid.BeginEdit(False)
+                           grid.EditingControl.Text = pText
+                           grid.NotifyCurrentCellDirty(True)
+                       End Sub
         For Each lProgram In {"SAPLMGMM", "SAPLGONE", "SAPMV45A"}
             OnForm(dialog.Form, Sub()
-                                    grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
-                                    grid.BeginEdit(False)
-                                    grid.EditingControl.Text = lProgram
-                                    grid.NotifyCurrentCellDirty(True)
-                                    grid.CurrentCell = grid.Rows(grid.CurrentCell.RowIndex).Cells(1)
-                                    grid.BeginEdit(False)
-                                    grid.EditingControl.Text = "0100"
-                                    grid.NotifyCurrentCellDirty(True)
+                                    typeCell(grid.Rows.Count - 1, 0, lProgram)
+                                    typeCell(grid.CurrentCell.RowIndex, 1, "0100")
+                                    ' Leaving the row for the new-row line commits it.
                                     grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
                                 End Sub)
         Next
