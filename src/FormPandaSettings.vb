@@ -36,7 +36,33 @@ Public Class FormPandaSettings
         ' Create a new collection
         _bindingListParameterToSend = New BindingList(Of clsServerSendParameter)(_settings.SendParameters)
 
-        DataGridViewParametersToSend.DataSource = _bindingListParameterToSend
+        ' The grid holds its rows itself (Mono's DataGridView fails on rows typed into a bound
+        ' list); ReadGridRows writes them back into this list.
+        For Each lName In {"Result", "Name", "Value", "Comment"}
+            DataGridViewParametersToSend.Columns.Add(lName, lName)
+        Next
+        DataGridViewParametersToSend.Columns.Insert(3, New DataGridViewCheckBoxColumn With {.Name = "Active", .HeaderText = "Active"})
+        For Each lParameter In _settings.SendParameters
+            DataGridViewParametersToSend.Rows(DataGridViewParametersToSend.Rows.Add(lParameter.Result, lParameter.Name, lParameter.Value, lParameter.Active, lParameter.Comment)).Tag = lParameter
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Writes the grid's rows back into the settings' own list, keeping each row's parameter.
+    ''' </summary>
+    Private Sub ReadGridRows()
+        DataGridViewParametersToSend.EndEdit()
+        _bindingListParameterToSend.Clear()
+        For Each lRow As DataGridViewRow In DataGridViewParametersToSend.Rows
+            If lRow.IsNewRow Then Continue For
+            Dim lParameter As clsServerSendParameter = If(lRow.Tag, New clsServerSendParameter)
+            lParameter.Result = If(lRow.Cells(0).Value, "")
+            lParameter.Name = If(lRow.Cells(1).Value, "")
+            lParameter.Value = If(lRow.Cells(2).Value, "")
+            lParameter.Active = CBool(lRow.Cells(3).Value)
+            lParameter.Comment = If(lRow.Cells(4).Value, lParameter.Comment)
+            _bindingListParameterToSend.Add(lParameter)
+        Next
     End Sub
 
     Public Overloads Function ShowDialog(pScanner As clsScanner, Optional pNewScanner As Boolean = False) As clsScanner.PandaSettings
@@ -101,9 +127,9 @@ Public Class FormPandaSettings
             lParaLED_LR.Active = True
             pSettings.SendParameters.Add(lParaLED_LR)
         End If
-        ' Kept by reference: the grid's BindingList wraps this same SendParameters list, so row
-        ' edits and deletes reach the caller's settings even after Cancel. Only Port and
-        ' UseEndOfTransmission wait for Save.
+        ' Kept by reference: the grid's rows are written back into this same SendParameters list
+        ' when the dialog closes, so row edits and deletes reach the caller's settings even after
+        ' Cancel. Only Port and UseEndOfTransmission wait for Save.
         _settings = pSettings ' ohne .CLONE
         TabControlParametersToSend.SelectTab(selectTab)
         MyBase.ShowDialog()
@@ -121,6 +147,7 @@ Public Class FormPandaSettings
         ' Runs after Save and Cancel alike, so the listener is stopped whichever way the dialog
         ' closes.
         CloseSocket()
+        ReadGridRows()
     End Sub
 
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
@@ -230,6 +257,7 @@ Public Class FormPandaSettings
         _webServer.UseEndOfTransmission = CheckBoxUseEndOfTransmission.Checked
         ' This is a snapshot of the rows at start time, so rows added or deleted later are not
         ' sent until the service is restarted.
+        ReadGridRows()
         _webServer.SendParameters = _bindingListParameterToSend.ToList
 
         If Not String.IsNullOrEmpty(_webServer.Port) And IsNumeric(_webServer.Port) Then
@@ -242,6 +270,7 @@ Public Class FormPandaSettings
     End Sub
 
     Private Sub ButtonDeleteRow_Click(sender As Object, e As EventArgs) Handles ButtonDeleteRow.Click
+        ReadGridRows()
         If _bindingListParameterToSend.Any() AndAlso (Not IsNothing(DataGridViewParametersToSend.CurrentRow) And Not IsNothing(DataGridViewParametersToSend.CurrentCell)) Then
             Dim selectedRowIndex As Integer = -1
             If DataGridViewParametersToSend.SelectedRows.Count > 0 Then
@@ -257,7 +286,7 @@ Public Class FormPandaSettings
             ' list, and RemoveAt would throw on it.
             If Not selectedRowIndex = _bindingListParameterToSend.Count Then
                 _bindingListParameterToSend.RemoveAt(selectedRowIndex)
-                _bindingListParameterToSend.ResetBindings()
+                DataGridViewParametersToSend.Rows.RemoveAt(selectedRowIndex)
             End If
         End If
     End Sub

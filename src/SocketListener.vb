@@ -108,13 +108,13 @@ Public Class SocketListener
                 End If
 
                 content = state.sb.ToString()
-                handler.BeginReceive(state.buffer, 0, StateObject.BufferSize, SocketFlags.None, AddressOf ReadCallback, state)
                 If m_WartenAufEndezeichen Then
                     If content.IndexOf(m_Endezeichen) > -1 Then
                         'Wir haben das Endezeichen so entfernen wir es
                         content = content.Substring(0, content.IndexOf(m_Endezeichen))
                     Else
                         ' Wir haben noch kein Endezeichen also lesen wir noch ein wenig weiter
+                        handler.BeginReceive(state.buffer, 0, StateObject.BufferSize, SocketFlags.None, AddressOf ReadCallback, state)
                         Return
                     End If
                 End If
@@ -122,6 +122,7 @@ Public Class SocketListener
                 '@ Hier ist der Endpunkt wo man das Ergebnis oder die Daten abrufen kann. Oben sind die Fehlersuchen usw. weggelaufen
                 StringErhalten(handler, content)
                 state.sb = New System.Text.StringBuilder
+                handler.BeginReceive(state.buffer, 0, StateObject.BufferSize, SocketFlags.None, AddressOf ReadCallback, state)
             End If
         Catch ex As Exception
         End Try

@@ -216,6 +216,30 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub TcpSendParameterTypedInTheScannerSettingsComesBackOnSave()
+        Dim phone As New clsScanner With {.ScannerName = "Capture phone", .ScannerType = clsScanner.ScannerTypes.scanTXM}
+        ' As the scanner editor's settings button opens it for a new scanner.
+        Dim dialog As New Dialog(Of FormPandaSettings)(Function() New FormPandaSettings().ShowDialog(phone, True))
+        Dim grid = Find(Of DataGridView)(dialog.Form, "DataGridViewParametersToSend")
+        OnForm(dialog.Form, Sub()
+                                dialog.Form.TabControlParametersToSend.SelectTab(1)
+                                grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
+                                For lColumn = 0 To 2
+                                    grid.CurrentCell = grid.Rows(grid.CurrentCell.RowIndex).Cells(lColumn)
+                                    grid.BeginEdit(False)
+                                    grid.EditingControl.Text = {"OK", "SND", "1"}(lColumn)
+                                    grid.NotifyCurrentCellDirty(True)
+                                Next
+                                grid.CurrentCell = grid.Rows(0).Cells(0)
+                            End Sub)
+        Click(dialog.Form, "ButtonDeleteRow")
+        Click(dialog.Form, "ButtonSave")
+        Dim rows = DirectCast(dialog.Result(), clsScanner.PandaSettings).SendParameters
+        Assert.Same(phone.PandaSetting.SendParameters, rows)
+        Assert.Equal({"OK TON BP", "OK LED LG", "NOK ACK NOK", "NOK TON BPL", "NOK LED LR", "OK SND 1"}, rows.Select(Function(p) p.Result & " " & p.Name & " " & p.Value))
+    End Sub
+
+    <Fact>
     Public Sub TcpPortInUseIsReportedAndClosingDoesNotFault()
         Dim phone = AddScanner("Capture phone", clsScanner.ScannerTypes.scanTXM)
         phone.PandaSetting.Port = "6643"
