@@ -23,7 +23,7 @@ Public Class BluetoothLEDeviceDisplay
             Return deviceInfo
         End Get
         Private Set(ByVal Value As DeviceInformation)
-            Me._DeviceInformation = Value
+            Me.deviceInfo = Value
         End Set
     End Property
 
