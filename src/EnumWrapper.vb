@@ -16,7 +16,7 @@ Friend Class EnumWrapper(Of T)
 			Return [Enum].GetName(GetType(T), Key)
 		End Get
 		Set(value As String)
-			_value = CInt([Enum].Parse(GetType(T), value))
+			Key = CInt([Enum].Parse(GetType(T), value))
 		End Set
 	End Property
 	Private _value As String
