@@ -237,6 +237,7 @@ Public Class FormActivityAlter
         ' unbound. The chosen item joins this activity in memory and is not written to the store
         ' here.
         Dim lTransaction As clsTransaction = lDataGridViewTransactions.ShowDialog(lTransactions)
+        lDataGridViewTransactions.Dispose()
         If Not IsNothing(lTransaction) Then
 
             _activity.Transactions.Add(lTransaction)
@@ -254,6 +255,7 @@ Public Class FormActivityAlter
         End If
 
         Dim lTrigger As clsTrigger = lDataGridViewTriggers.ShowDialog(lTriggers)
+        lDataGridViewTriggers.Dispose()
         If Not IsNothing(lTrigger) Then
 
             _activity.Triggers.Add(lTrigger)
@@ -271,6 +273,7 @@ Public Class FormActivityAlter
         End If
 
         Dim lBarcode As clsBarcode = lDataGridViewBarcodes.ShowDialog(lBarcodes)
+        lDataGridViewBarcodes.Dispose()
         If Not IsNothing(lBarcode) Then
 
             _activity.Barcodes.Add(lBarcode)
@@ -288,6 +291,7 @@ Public Class FormActivityAlter
         End If
 
         Dim lBlePoint As clsBlePoint = lDataGridViewBlePoints.ShowDialog(lBlePoints)
+        lDataGridViewBlePoints.Dispose()
         If Not IsNothing(lBlePoint) Then
 
             _activity.Blepoints.Add(lBlePoint)
@@ -300,6 +304,7 @@ Public Class FormActivityAlter
         If Not IsNothing(lTransaction) Then
             Dim lDataGridViewTransactions As FormTransactionAlter = New FormTransactionAlter
             Dim lNewTransaction As clsTransaction = lDataGridViewTransactions.ShowDialog(lTransaction, False)
+            lDataGridViewTransactions.Dispose()
             ' The entry is replaced only when the dialog returns an object that Equals the
             ' original. IndexOf uses the same comparison to find its position.
             If Not IsNothing(lNewTransaction) = True And lTransaction.Equals(lNewTransaction) Then
@@ -324,6 +329,7 @@ Public Class FormActivityAlter
         If Not IsNothing(lTrigger) Then
             Dim lDataGridViewTriggers As FormTriggerAlter = New FormTriggerAlter
             Dim lNewTrigger As clsTrigger = lDataGridViewTriggers.ShowDialog(lTrigger, False)
+            lDataGridViewTriggers.Dispose()
             If Not IsNothing(lNewTrigger) = True And lTrigger.Equals(lNewTrigger) Then
                 Dim lIndex As Integer = _activity.Triggers.IndexOf(lTrigger)
                 If lIndex > -1 Then
@@ -346,6 +352,7 @@ Public Class FormActivityAlter
         If Not IsNothing(lBarcode) Then
             Dim lDataGridViewBarcodes As FormBarcodeAlter = New FormBarcodeAlter
             Dim lNewBarcode As clsBarcode = lDataGridViewBarcodes.ShowDialog(lBarcode, False)
+            lDataGridViewBarcodes.Dispose()
             If Not IsNothing(lNewBarcode) = True And lBarcode.Equals(lNewBarcode) Then
                 Dim lIndex As Integer = _activity.Barcodes.IndexOf(lBarcode)
                 If lIndex > -1 Then
@@ -366,6 +373,7 @@ Public Class FormActivityAlter
         If Not IsNothing(lBlePoint) Then
             Dim lDataGridViewBlePoints As FormBlePointAlter = New FormBlePointAlter
             Dim lNewBlePoint As clsBlePoint = lDataGridViewBlePoints.ShowDialog(lBlePoint, False)
+            lDataGridViewBlePoints.Dispose()
             If Not IsNothing(lNewBlePoint) = True And lBlePoint.Equals(lNewBlePoint) Then
                 Dim lIndex As Integer = _activity.Blepoints.IndexOf(lBlePoint)
                 If lIndex > -1 Then
@@ -472,6 +480,7 @@ Public Class FormActivityAlter
         Dim lDataGridViewTransactions As FormTransactionAlter = New FormTransactionAlter
         ' Passing Nothing with True asks the edit form to create a new item.
         Dim lTransaction As clsTransaction = lDataGridViewTransactions.ShowDialog(Nothing, True)
+        lDataGridViewTransactions.Dispose()
         If Not IsNothing(lTransaction) Then
             ' A newly created item is written to the store at once. It stays there even if this
             ' activity dialog is later cancelled.
@@ -484,6 +493,7 @@ Public Class FormActivityAlter
     Private Sub ButtonAddNewTrigger_Click(sender As Object, e As EventArgs) Handles ButtonAddNewTrigger.Click
         Dim lDataGridViewTriggers As FormTriggerAlter = New FormTriggerAlter
         Dim lTrigger As clsTrigger = lDataGridViewTriggers.ShowDialog(Nothing, True)
+        lDataGridViewTriggers.Dispose()
         If Not IsNothing(lTrigger) Then
             XmlObject(Of clsTrigger).Save(lTrigger)
             _activity.Triggers.Add(lTrigger)
@@ -494,6 +504,7 @@ Public Class FormActivityAlter
     Private Sub ButtonAddNewBarcode_Click(sender As Object, e As EventArgs) Handles ButtonAddNewBarcode.Click
         Dim lDataGridViewBarcodes As FormBarcodeAlter = New FormBarcodeAlter
         Dim lBarcode As clsBarcode = lDataGridViewBarcodes.ShowDialog(Nothing, True)
+        lDataGridViewBarcodes.Dispose()
         If Not IsNothing(lBarcode) Then
             XmlObject(Of clsBarcode).Save(lBarcode)
             _activity.Barcodes.Add(lBarcode)
@@ -504,6 +515,7 @@ Public Class FormActivityAlter
     Private Sub ButtonAddNewBlePoint_Click(sender As Object, e As EventArgs) Handles ButtonAddNewBlePoint.Click
         Dim lDataGridViewBlePoints As FormBlePointAlter = New FormBlePointAlter
         Dim lBlePoint As clsBlePoint = lDataGridViewBlePoints.ShowDialog(Nothing, True)
+        lDataGridViewBlePoints.Dispose()
         If Not IsNothing(lBlePoint) Then
             XmlObject(Of clsBlePoint).Save(lBlePoint)
             _activity.Blepoints.Add(lBlePoint)
