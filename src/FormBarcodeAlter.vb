@@ -461,6 +461,7 @@ Public Class FormBarcodeAlter
 
         End If
 
+        Me.RefreshItems()
     End Sub
 
 End Class
