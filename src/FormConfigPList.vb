@@ -81,6 +81,7 @@ Public Class FormConfigPList
             ' uses GUID because the list is replaced.
             For row As Integer = 0 To _configPList.Count - 1
                 If _configPList(row).GUID = currentItem.GUID Then
+                    DataGridView1.ClearSelection()
                     DataGridView1.Rows(row).Cells(0).Selected = True
                 End If
             Next
