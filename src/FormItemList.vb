@@ -36,12 +36,15 @@ Public Class FormItemList
         ' is then restored by matching GUID.
         Dim selectedItem = GetSelectedItem()
         Dim List As IEnumerable(Of Object) = Nothing
-        ' The first load reads from the XmlListsDB handed to Show. Every later refresh reloads
-        ' through LoadAll on the item instance.
+        ' The first load reads from the XmlListsDB handed to Show, or through LoadAll when it holds
+        ' no list for the type. Every later refresh reloads through LoadAll on the item instance.
         If _isRefreshed Then
             List = _item.LoadAll()
         Else
             List = GetObjectList(_item)
+            If IsNothing(List) Then
+                List = _item.LoadAll()
+            End If
             _isRefreshed = True
         End If
         DataGridView1.DataSource = List
@@ -75,16 +78,17 @@ Public Class FormItemList
     Private Function DeleteSelectedItem() As Boolean
         Dim selectedItem = GetSelectedItem()
         If Not IsNothing(selectedItem) Then
-            ' A web script's control elements are deleted one by one before the script itself.
-            If selectedItem.GetType = GetType(clsWebScript) Then
+            ' Deletion goes through the late-bound Delete of the instance given to Show. Its
+            ' result decides the success message.
+            Dim deleted As Boolean = _item.Delete(selectedItem)
+            ' A web script's control elements are deleted one by one after the script itself.
+            If deleted AndAlso selectedItem.GetType = GetType(clsWebScript) Then
                 Dim webScript As clsWebScript = selectedItem
                 For Each element In webScript.ControlElements
                     XmlObject(Of clsControlElement).Delete(element)
                 Next
             End If
-            ' Deletion goes through the late-bound Delete of the instance given to Show. Its
-            ' result decides the success message.
-            Return _item.Delete(selectedItem)
+            Return deleted
         Else
             Return False
         End If
