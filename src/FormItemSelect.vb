@@ -24,7 +24,7 @@ Public Class FormItemSelect
             lList.RemoveAll(Function(x) x.GUID = lItem.GUID)
         Next
         Me.DataGridView1.DataSource = lList
-        MyBase.Show()
+        MyBase.ShowDialog()
         Return returnItem
     End Function
 
