@@ -312,7 +312,9 @@ Public Class FormPandaSettings
                     ' 33-module code gives (33+8)×20 = 820 px, which the Zoom background layout
                     ' shrinks into the 315 px box. With no icon, the 0 and 6 icon arguments have
                     ' no effect.
+                    Dim oldImage = PictureBoxQRCode.BackgroundImage
                     PictureBoxQRCode.BackgroundImage = codeImage.GetGraphic(20, Color.Black, Color.White, Nothing, 0, 6, True)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     PictureBoxQRCode.Size = New Size(PictureBoxQRCode.Width, PictureBoxQRCode.Height)
                     PictureBoxQRCode.SizeMode = PictureBoxSizeMode.CenterImage
                     PictureBoxQRCode.SizeMode = PictureBoxSizeMode.StretchImage
