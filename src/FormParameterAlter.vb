@@ -35,9 +35,9 @@ Public Class FormParameterAlter
                 RichTextBoxParameterField.Text = _parameter.Field
                 RichTextBoxDynPro.Text = _parameter.ParameterDynpro
                 RichTextBoxProgram.Text = _parameter.ParameterProgram
-                ' ShowDialog starts with an empty value box, so the returned ParameterValue is
-                ' only what was typed or captured from SAP.
-                TextBoxValue.Text = ""
+                ' ShowDialog starts with the stored value, so the returned ParameterValue keeps it
+                ' unless a new value is typed or captured from SAP.
+                TextBoxValue.Text = _parameter.ParameterValue
                 RichTextBoxComment.Text = _parameter.Comment
             End If
         Else
@@ -61,6 +61,7 @@ Public Class FormParameterAlter
         refreshlabels()
 
         'wait for dialog result
+        _canceled = True
         MyBase.ShowDialog()
 
         'return result
