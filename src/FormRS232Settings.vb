@@ -175,6 +175,8 @@ Public Class FormRS232Settings
             Using sOut As StreamReader = pProcess1.StandardOutput
                 sInput = sOut.ReadToEnd()
             End Using
+            pProcess1.WaitForExit()
+            pProcess1.Dispose()
             ' Lines split on CR still carry the LF, which Trim removes.
             For Each sLine As String In sInput.Split(ControlChars.Cr)
                 Dim c As String = sLine.Trim.ToLower
