@@ -304,6 +304,10 @@ Public Class FormRegEx
                 Controls.Remove(_validTextbox(i))
                 Controls.Remove(_validButtonTest(i))
                 Controls.Remove(_validButtonCreator(i))
+                _validButtonDelete(i).Dispose()
+                _validTextbox(i).Dispose()
+                _validButtonTest(i).Dispose()
+                _validButtonCreator(i).Dispose()
                 _validButtonDelete.RemoveAt(i)
                 _validTextbox.RemoveAt(i)
                 _validButtonTest.RemoveAt(i)
@@ -326,6 +330,10 @@ Public Class FormRegEx
                 Controls.Remove(_faultyTextbox(i))
                 Controls.Remove(_faultyButtonTest(i))
                 Controls.Remove(_faultyButtonCreator(i))
+                _faultyButtonDelete(i).Dispose()
+                _faultyTextbox(i).Dispose()
+                _faultyButtonTest(i).Dispose()
+                _faultyButtonCreator(i).Dispose()
                 _faultyButtonDelete.RemoveAt(i)
                 _faultyTextbox.RemoveAt(i)
                 _faultyButtonTest.RemoveAt(i)
@@ -387,14 +395,23 @@ Public Class FormRegEx
     ''' and the lists built when opening are discarded.
     ''' </summary>
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
-        _valids = New List(Of Regex)
-        For i = 0 To _validTextbox.Count - 1
-            _valids.Add(New Regex(_validTextbox(i).Text))
-        Next
-        _faulties = New List(Of Regex)
-        For i = 0 To _faultyTextbox.Count - 1
-            _faulties.Add(New Regex(_faultyTextbox(i).Text))
-        Next
+        Dim current As TextBox = Nothing
+        Try
+            _valids = New List(Of Regex)
+            For i = 0 To _validTextbox.Count - 1
+                current = _validTextbox(i)
+                _valids.Add(New Regex(current.Text))
+            Next
+            _faulties = New List(Of Regex)
+            For i = 0 To _faultyTextbox.Count - 1
+                current = _faultyTextbox(i)
+                _faulties.Add(New Regex(current.Text))
+            Next
+        Catch ex As ArgumentException
+            MessageBox.Show(ex.Message)
+            If current IsNot Nothing Then current.Focus()
+            Return
+        End Try
         _canceled = False
         Close()
     End Sub
