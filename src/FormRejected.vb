@@ -25,8 +25,10 @@ Public Class FormRejected
         ' A dialog only hides on closing. A dialog hidden instead of closed keeps its owner (the
         ' capture window) from closing under Mono.
         If Me.Modal Then Exit Sub
-        ' Closing is cancelled so this instance survives and can be shown again.
-        e.Cancel = True
-        Me.Hide()
+        ' A user close is cancelled so this instance survives and can be shown again.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 End Class
