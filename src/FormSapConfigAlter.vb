@@ -121,6 +121,7 @@ Public Class FormSapConfigAlter
 
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
 
+        If _sapConfig Is Nothing Then _sapConfig = New SapConfig
         With _sapConfig
             .ConfigName = Me.RichTextBoxConfigName.Text
             .ApplicationServer = Me.RichTextBoxApplicationServer.Text
