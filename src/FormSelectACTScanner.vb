@@ -12,18 +12,19 @@ Public Class FormSelectACTScanner
 
     Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
         Try
-            Dim lFormPandaSettings As New FormPandaSettings
-            ' This is Nothing when no scanner was listed; the next line then throws into the
-            ' Catch.
-            Dim lScanner As clsScanner = ComboBoxACTScanners.SelectedItem
+            Using lFormPandaSettings As New FormPandaSettings
+                ' This is Nothing when no scanner was listed; the next line then throws into the
+                ' Catch.
+                Dim lScanner As clsScanner = ComboBoxACTScanners.SelectedItem
 
-            Dim lPanda As clsScanner.PandaSettings = lFormPandaSettings.ShowDialog(lScanner.PandaSetting, False, 1)
-            If Not IsNothing(lPanda) Then
-                lScanner.PandaSetting = lPanda
-            End If
-            XmlObject(Of clsScanner).Save(lScanner)
+                Dim lPanda As clsScanner.PandaSettings = lFormPandaSettings.ShowDialog(lScanner.PandaSetting, False, 1)
+                If Not IsNothing(lPanda) Then
+                    lScanner.PandaSetting = lPanda
+                End If
+                XmlObject(Of clsScanner).Save(lScanner)
 
-            Me.Close()
+                Me.Close()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
