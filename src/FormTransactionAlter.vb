@@ -53,6 +53,7 @@ Public Class FormTransactionAlter
     Private Sub ButtonValueValidation_Click()
         Dim FormRegExTemp = New FormRegEx()
         FormRegExTemp.ShowDialog(_transaction.RegExValids, _transaction.RegExFaulty, False)
+        FormRegExTemp.Dispose()
     End Sub
 
     ''' <summary>
@@ -97,6 +98,7 @@ Public Class FormTransactionAlter
     Private Sub ButtonMessageHandling_Click()
         Dim FormOptionsTemp As New FormTransactionMessageHandling
         Dim resultMessageHandlings = FormOptionsTemp.ShowDialog(_transaction.MessageHandlingList)
+        FormOptionsTemp.Dispose()
         ' A Nothing result leaves the current message handling list unchanged.
         If Not IsNothing(resultMessageHandlings) Then
             _transaction.MessageHandlingList = resultMessageHandlings
@@ -110,6 +112,7 @@ Public Class FormTransactionAlter
             Case clsTransaction.TransactionTypes.BatchInput.ToString
                 Dim FormBatchInputSelectTemp As New FormBatchInputSelect
                 Dim resultBatchInput = FormBatchInputSelectTemp.ShowDialog(New List(Of clsBatchInput))
+                FormBatchInputSelectTemp.Dispose()
                 If Not IsNothing(resultBatchInput) Then
                     _transaction.BatchInput = resultBatchInput
                     RichTextBoxBatchInput.Text = resultBatchInput.BatchInputName
@@ -117,6 +120,7 @@ Public Class FormTransactionAlter
             Case clsTransaction.TransactionTypes.GuiScripting.ToString
                 Dim FormGuiScriptingSelectTemp As New FormGuiScriptingSelect
                 Dim resultGuiScripting = FormGuiScriptingSelectTemp.ShowDialog(New List(Of clsGuiScripting))
+                FormGuiScriptingSelectTemp.Dispose()
                 If Not IsNothing(resultGuiScripting) Then
                     _transaction.GuiScripting = resultGuiScripting
                     RichTextBoxBatchInput.Text = resultGuiScripting.GuiScriptingName
@@ -124,6 +128,7 @@ Public Class FormTransactionAlter
             Case clsTransaction.TransactionTypes.PowerShell.ToString
                 Dim FormPowerShellScriptTemp As New FormPowerShellScriptSelect
                 Dim resultPowerShellScript = FormPowerShellScriptTemp.ShowDialog(New List(Of clsScript))
+                FormPowerShellScriptTemp.Dispose()
                 If Not IsNothing(resultPowerShellScript) Then
                     _transaction.PowerShellScript = resultPowerShellScript
                     RichTextBoxBatchInput.Text = resultPowerShellScript.PowerShellScriptName
@@ -135,6 +140,7 @@ Public Class FormTransactionAlter
             Case clsTransaction.TransactionTypes.WebScript.ToString
                 Dim FormWebScriptTemp As New FormWebScriptSelect
                 Dim resultWebScript = FormWebScriptTemp.ShowDialog(New List(Of clsWebScript))
+                FormWebScriptTemp.Dispose()
                 If Not IsNothing(resultWebScript) Then
                     _transaction.WebScript = resultWebScript
                     RichTextBoxBatchInput.Text = resultWebScript.WebScriptName
@@ -184,6 +190,7 @@ Public Class FormTransactionAlter
                             End If
                     End Select
                 Else
+                    _transaction = New clsTransaction()
                     ComboBoxTransactionType.SelectedIndex = 0
                 End If
         Else
@@ -263,6 +270,7 @@ Public Class FormTransactionAlter
                         End If
                 End Select
             Else
+                _transaction = New clsTransaction()
                 ComboBoxTransactionType.SelectedIndex = 0
             End If
         Else
