@@ -74,6 +74,7 @@ Public Class FormTransactionSelect
     Private Sub ButtonNewTransaction_Click(sender As Object, e As EventArgs) Handles ButtonNewTransaction.Click
         Dim formTransactionAlter As New FormTransactionAlter
         Dim transaction As clsTransaction = formTransactionAlter.ShowDialog(Nothing, True)
+        formTransactionAlter.Dispose()
         If Not IsNothing(transaction) Then
             XmlObject(Of clsTransaction).Save(transaction)
             transactions.Add(transaction)
