@@ -340,7 +340,7 @@ Public Class FormWebClientAlter
     End Sub
     Private Sub SetPort()
         Dim iPort As Integer = 6060
-        Integer.TryParse(RichTextBoxWebServicePort.Text, iPort)
+        If Not Integer.TryParse(RichTextBoxWebServicePort.Text, iPort) Then iPort = 6060
         m_Server.Port = iPort
     End Sub
 
