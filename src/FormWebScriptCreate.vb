@@ -114,7 +114,9 @@ Public Class FormWebScriptCreate
             _webScript.Timeout = Convert.ToInt32(Convert.ToDecimal(TextBoxTimeout.Text))
             _webScript.Source = TextBoxSource.Text
 
-            _webScript.ControlElements = _bindingListControlElement.ToList()
+            If Not IsNothing(_bindingListControlElement) Then
+                _webScript.ControlElements = _bindingListControlElement.ToList()
+            End If
             xResult = _webScript
         End If
         Return xResult
@@ -128,7 +130,6 @@ Public Class FormWebScriptCreate
     Private Sub FormWebScriptCreate_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ButtonStopWebScript_Click(Nothing, Nothing)
         Me._isStopAllEnabled = True
-        Me._canceled = True
         Threading.Thread.Sleep(100)
 
         RemoveHandler WebBrowser1.GotFocus, AddressOf WebBrowser1_GotFocus
@@ -169,12 +170,12 @@ Public Class FormWebScriptCreate
                 Catch ex2 As Exception
                 End Try
             End Try
-        Loop
+        Loop Until BackgroundWorkerCheckBrowser.CancellationPending
     End Sub
     Private Sub BackgroundWorkerCheckFrames_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerCheckFrames.DoWork
         Do
             System.Threading.Thread.Sleep(200)
-        Loop
+        Loop Until BackgroundWorkerCheckFrames.CancellationPending
     End Sub
 
     Private Sub ButtonToggle_Click(sender As Object, e As EventArgs) Handles ButtonToggle.Click
@@ -436,9 +437,8 @@ Public Class FormWebScriptCreate
                                     With xElementList.First
                                         .setAttribute("value", xValue)
                                         .click()
-                                        ' RunWebScript runs on a worker thread, so SendKeys is
-                                        ' marshalled to the UI thread. The Enter goes to whichever
-                                        ' element has focus after the click.
+                                        ' SendKeys is sent through Invoke on the form. The Enter
+                                        ' goes to whichever element has focus after the click.
                                         Me.Invoke(CType(Sub() System.Windows.Forms.SendKeys.Send("{ENTER}"), Action))
                                     End With
                                 ElseIf xElementList.Count > 1 Then
@@ -529,7 +529,7 @@ Public Class FormWebScriptCreate
                                                 .ID = "message Text-txt"
                                             }
                                             Dim xElementList2 As List(Of IHTMLElement) = HtmlHelper.FindMatchingElements(_document, y)
-                                            If xElementList2.Any AndAlso xElementList.Count = 1 Then
+                                            If xElementList2.Any AndAlso xElementList2.Count = 1 Then
                                                 xResult = HtmlHelper.GetElementValue(xElementList2.First)
                                             End If
                                         Else
@@ -610,8 +610,8 @@ Public Class FormWebScriptCreate
             Next
 
             If Not IsNothing(_bindingListControlElement) Then
-                ' Result changes were made off the UI thread. The bindings and grid are refreshed
-                ' through Invoke so the grid shows them.
+                ' The bindings and grid are refreshed through Invoke so the grid shows the new
+                ' results.
                 Threading.Thread.Sleep(100)
                 Me.Invoke(CType(Sub() _bindingListControlElement.ResetBindings(), Action))
                 Me.Invoke(CType(Sub() RefreshDataGridView(), Action))
@@ -621,6 +621,7 @@ Public Class FormWebScriptCreate
             ButtonPlayWebScript.BackColor = Color.Transparent
 
         Catch ex As Exception
+            _isWebScriptRunning = False
             MsgBox(ex.Message)
         End Try
 
@@ -634,11 +635,11 @@ Public Class FormWebScriptCreate
             End If
 
             Dim xElapsed As Integer = 0
-            ' The loop runs while the page is still loading or fewer than Timeout sleeps have
-            ' passed. Every waiting step therefore takes at least Timeout × pElapsedTime
-            ' milliseconds. With the defaults 12 and 120 that is 12 × 120 = 1440 ms, even when the
-            ' page is already complete. Timeout counts sleeps here, not seconds.
-            Do While Not _isDocumentCompleted Or xElapsed < Convert.ToInt32(Convert.ToDecimal(TextBoxTimeout.Text))
+            ' The loop runs while the page is still loading and fewer than Timeout sleeps have
+            ' passed. Every waiting step therefore takes at most Timeout × pElapsedTime
+            ' milliseconds. With the defaults 12 and 120 that is 12 × 120 = 1440 ms, and no wait
+            ' when the page is already complete. Timeout counts sleeps here, not seconds.
+            Do While Not _isDocumentCompleted And xElapsed < Convert.ToInt32(Convert.ToDecimal(TextBoxTimeout.Text))
                 Threading.Thread.Sleep(pElapsedTime)
                 xElapsed += 1
                 Application.DoEvents()
@@ -665,7 +666,7 @@ Public Class FormWebScriptCreate
         If WebBrowser1.ReadyState = WebBrowserReadyState.Complete Then
             Dim xPath As String = e.Url.AbsolutePath
 
-            If xPath = ("about:blank") Then
+            If e.Url.AbsoluteUri = ("about:blank") Then
                 Exit Sub
             End If
 
@@ -864,10 +865,10 @@ Public Class FormWebScriptCreate
                     Catch ex As Exception
 
                     End Try
-                    ' Scanning stops at the first frame that has no focused element other than
-                    ' BODY. Frames after it are not examined in this call.
+                    ' A frame that has no focused element other than BODY is skipped, and the
+                    ' scan goes on with the next frame.
                     If IsNothing(xHTMLElement) OrElse xHTMLElement.tagName = "BODY" Then
-                        Exit For
+                        Continue For
                     End If
                     ' A focused cell is replaced by its first child that has a non-empty id. If
                     ' there is none, the element becomes Nothing and nothing is recorded.
@@ -1088,8 +1089,8 @@ Public Class FormWebScriptCreate
 
     ''' <summary>
     ''' Play is ignored while recording or while a run is already active. Results are cleared first
-    ''' so that only this run's results remain. The run uses a background thread so the browser
-    ''' keeps pumping events while steps wait.
+    ''' so that only this run's results remain. The run is started from a background thread and
+    ''' marshalled to the UI thread, where the browser keeps pumping events while steps wait.
     ''' </summary>
     Private Sub ButtonPlayWebScript_Click(sender As Object, e As EventArgs) Handles ButtonPlayWebScript.Click
         _isStopAllEnabled = False
@@ -1101,7 +1102,7 @@ Public Class FormWebScriptCreate
 
             ButtonPlayWebScript.BackColor = Color.LightGreen
 
-            Dim t = New Thread(Sub() RunWebScript())
+            Dim t = New Thread(Sub() Me.Invoke(CType(Sub() RunWebScript(), Action)))
             t.IsBackground = True
             t.Start()
         End If
@@ -1191,7 +1192,7 @@ Public Class FormWebScriptCreate
             .Class_ = If(Not [String].IsNullOrEmpty(DataGridViewControls.Rows(rowIndex).Cells("Class_").Value), DataGridViewControls.Rows(rowIndex).Cells("Class_").Value.ToString, "")
             .Value = If(Not [String].IsNullOrEmpty(DataGridViewControls.Rows(rowIndex).Cells("Value").Value), DataGridViewControls.Rows(rowIndex).Cells("Value").Value.ToString, "")
 
-            If IsNothing(pAction) Then
+            If pAction = clsControlElement.EnumAction.None Then
                 .Action = If(Not [String].IsNullOrEmpty(DataGridViewControls.Rows(rowIndex).Cells("Action").Value), DataGridViewControls.Rows(rowIndex).Cells("Action").Value, 0)
             Else
                 .Action = pAction
