@@ -81,19 +81,19 @@ Module HtmlHelper
             Try
                 ' A frame whose document cannot be read throws here, and the empty Catch moves on
                 ' to the next frame.
-                Dim htmlDoc = CType(DirectCast(frame, HTMLFrameElement).document, DispHTMLDocument)
+                Dim htmlDoc = CType(DirectCast(frame, IHTMLFrameBase2).contentWindow.document, DispHTMLDocument)
                 allElements = htmlDoc.getElementById(controlElement.ID)
                 If Not IsNothing(allElements) Then
                     matchingElements.Add(allElements)
                     Return matchingElements
                 End If
-                ' If the ID is not in the frame, the first child of any TD that has a non-empty id
-                ' is returned, whatever that id is.
+                ' If getElementById misses it, a child of any TD whose id equals the configured ID
+                ' is returned.
                 For Each element As IHTMLElement In htmlDoc.all
                     If element.tagName = "TD" Then
                         If Not IsNothing(element.children) Then
                             For Each childElement As IHTMLElement In element.children
-                                If Not String.IsNullOrEmpty(childElement.id) Then
+                                If Not String.IsNullOrEmpty(childElement.id) AndAlso childElement.id = controlElement.ID Then
                                     matchingElements.Add(childElement)
                                     Return matchingElements
                                 End If

@@ -40,9 +40,8 @@ Namespace mshtml
         Sub submit()
     End Interface
 
-    Public Interface HTMLFrameElement
-        Inherits IHTMLElement
-        ReadOnly Property document As Object
+    Public Interface IHTMLFrameBase2
+        ReadOnly Property contentWindow As IHTMLWindow2
     End Interface
 
     Public Interface HTMLBaseElement
