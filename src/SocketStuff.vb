@@ -76,6 +76,8 @@ Friend Class SocketStuff
                 RaiseEvent OnAntwort(Me, New AntwortEventArgs(pText, System.Text.Encoding.ASCII.GetString(m_readbytes, 0, bytesRead)))
             Catch ex As Exception
                 Return SetError(If(ex.InnerException Is Nothing, If(ex.Message, ""), ex.InnerException.Message))
+            Finally
+                If m_TcpClient IsNot Nothing Then m_TcpClient.Close()
             End Try
             Return True
         End If
