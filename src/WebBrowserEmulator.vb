@@ -20,6 +20,7 @@ Public Module WebBrowserEmulator
         Try
             Dim key As RegistryKey
             key = Registry.LocalMachine.OpenSubKey(InternetExplorerRootKey)
+            Using key
             If Not IsNothing(key) Then
                 Dim value As Object = key.GetValue("svcVersion")
                 If IsNothing(value) Then
@@ -33,6 +34,7 @@ Public Module WebBrowserEmulator
                     End If
                 End If
             End If
+            End Using
         Catch ex As Exception
         End Try
         Return result
@@ -43,6 +45,7 @@ Public Module WebBrowserEmulator
         Try
             Dim key As RegistryKey
             key = Registry.CurrentUser.OpenSubKey(BrowserEmulationKey, True)
+            Using key
             If Not IsNothing(key) Then
                 ' The value name is the file name of the running executable, so a renamed
                 ' executable does not see an earlier setting.
@@ -52,6 +55,7 @@ Public Module WebBrowserEmulator
                     result = Convert.ToInt32(value)
                 End If
             End If
+            End Using
         Catch ex As Exception
         End Try
         Return result
@@ -64,6 +68,7 @@ Public Module WebBrowserEmulator
             ' Returns False if the key does not exist, because it is not created here. Returns
             ' True after the write or the delete.
             key = Registry.CurrentUser.OpenSubKey(BrowserEmulationKey, True)
+            Using key
             If Not IsNothing(key) Then
                 Dim programName As String = Path.GetFileName(Environment.GetCommandLineArgs()(0))
                 If emulationVersion <> BrowserEmulationVersion.Default_ Then
@@ -75,6 +80,7 @@ Public Module WebBrowserEmulator
                 End If
                 result = True
             End If
+            End Using
         Catch ex As Exception
         End Try
         Return result
