@@ -614,7 +614,7 @@ Public Class FormInput
                                                             Next
                                                         Next
                                                     End If
-                                                    Dim lParameters = _parameters.FindAll(Function(x) x.ParameterDynpro <> lTrigger.TriggerDynpro And x.ParameterProgram <> lTrigger.TriggerProgram)
+                                                    Dim lParameters = _parameters.FindAll(Function(x) x.ParameterDynpro <> lTrigger.TriggerDynpro Or x.ParameterProgram <> lTrigger.TriggerProgram)
                                                     If Not IsNothing(lParameters) Then
                                                         For Each lSapInfo In SapInfoList
                                                             For Each lParameter In lParameters

@@ -354,7 +354,7 @@ Public Class FormProcessInput
                                                 End If
 
                                                 'write configuration for the sapStateInfo.ParameterList NOT already added
-                                                Dim parameterNeeded = _parameters.FindAll(Function(x) x.ParameterDynpro <> trigger.TriggerDynpro And x.ParameterProgram <> trigger.TriggerProgram)
+                                                Dim parameterNeeded = _parameters.FindAll(Function(x) x.ParameterDynpro <> trigger.TriggerDynpro Or x.ParameterProgram <> trigger.TriggerProgram)
                                                 If Not IsNothing(parameterNeeded) Then
                                                     'write from screens already visible
                                                     For Each oldsap In SapInfoList
@@ -663,7 +663,7 @@ Public Class FormProcessInput
                                     Next
 
                                     'write configuration for other screen
-                                    Dim parameterNeeded = _parameters.FindAll(Function(x) x.ParameterDynpro <> SapInfoList.LastOrDefault.ScreenNumber And x.ParameterProgram <> SapInfoList.LastOrDefault.Program)
+                                    Dim parameterNeeded = _parameters.FindAll(Function(x) x.ParameterDynpro <> SapInfoList.LastOrDefault.ScreenNumber Or x.ParameterProgram <> SapInfoList.LastOrDefault.Program)
                                     If Not IsNothing(parameterNeeded) Then
                                         'search sapStateInfo.ParameterList for screenNumber
                                         For Each oldsap In SapInfoList

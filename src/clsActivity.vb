@@ -30,9 +30,9 @@ Public Class clsActivity
         If pActivity1.ActivityName = pActivity2.ActivityName And
                         pActivity1.Comment = pActivity2.Comment And
                         pActivity1.GUID = pActivity2.GUID And
-                        pActivity1.Transactions.Equals(pActivity2.Transactions) And
-                        pActivity1.Triggers.Equals(pActivity2.Triggers) And
-                        pActivity1.Barcodes.Equals(pActivity2.Barcodes) Then
+                        SameGuids(pActivity1.Transactions, pActivity2.Transactions, Function(x) x.GUID) And
+                        SameGuids(pActivity1.Triggers, pActivity2.Triggers, Function(x) x.GUID) And
+                        SameGuids(pActivity1.Barcodes, pActivity2.Barcodes, Function(x) x.GUID) Then
             Return True
         Else
             Return False
@@ -46,6 +46,11 @@ Public Class clsActivity
         Return Not (pActivity1 = pActivity2)
 
     End Operator
+
+    Private Shared Function SameGuids(Of T As Class)(pList1 As List(Of T), pList2 As List(Of T), pKey As Func(Of T, Guid)) As Boolean
+        Return pList1.Select(Function(x) If(IsNothing(x), Guid.Empty, pKey(x))).SequenceEqual(
+            pList2.Select(Function(x) If(IsNothing(x), Guid.Empty, pKey(x))))
+    End Function
 
 #Region "Activity"
     Private _activityName As String
@@ -217,7 +222,7 @@ Public Class clsActivity
             ' below sets priority.
             Dim parameterList As New Hashtable
             ' First priority goes to all parameters of the most recent screen.
-            If Not IsNothing(SapInfoList.LastOrDefault.ParameterList) Then
+            If Not IsNothing(SapInfoList) AndAlso Not IsNothing(SapInfoList.LastOrDefault.ParameterList) Then
                 For Each para In SapInfoList.LastOrDefault.ParameterList
                     Try
                         parameterList.Add(para.ParameterName, para.ParameterValue)
@@ -243,7 +248,7 @@ Public Class clsActivity
                 Dim sc As String = SapInfoList.LastOrDefault.ScreenNumber
                 Dim Prog As String = SapInfoList.LastOrDefault.Program
 
-                Dim NotRecentDynproParameters = commandBarcode.Parameters.FindAll(Function(x) x.ParameterDynpro <> sc And x.ParameterProgram <> Prog)
+                Dim NotRecentDynproParameters = commandBarcode.Parameters.FindAll(Function(x) x.ParameterDynpro <> sc Or x.ParameterProgram <> Prog)
 
 
                 If Not IsNothing(NotRecentDynproParameters) Then
@@ -282,7 +287,6 @@ Public Class clsActivity
             Dim r = New ExecuteReport(True, ExecuteReport.ExecuteErrorType.None, ExecuteReport.ErrorType2.Information,
                                 "Command Barcode " + pInput + " -> " + powerShellscript.PowerShellScriptName)
             retReportList.Add(r)
-            Return retReportList
 
         Next
         Return retReportList
