@@ -52,14 +52,14 @@ Public Class clsBatchInput
         ' The transaction code is not cleared.
         _instructions.Clear()
         If IO.File.Exists(pPath) Then
-            Dim fs As IO.StreamReader
-            fs = New IO.StreamReader(pPath)
+            Using fs As New IO.StreamReader(pPath)
             Dim tLine As String = fs.ReadLine
 
             Do Until tLine Is Nothing
                 InterpretLine(tLine)
                 tLine = fs.ReadLine
             Loop
+            End Using
         Else
             Return False
         End If
@@ -173,9 +173,11 @@ Public Class clsBatchInput
     ''' Assigning Nothing to a Guid stores Guid.Empty.
     ''' </summary>
     Public Sub AfterDeSerialization()
-        If Not IsNothing(SapConfigGuid) Then
+        If SapConfigGuid <> Guid.Empty Then
             SapConfig = XmlObject(Of Sap.SapConfig).Load(SapConfigGuid)
-            SapConfigGuid = Nothing
+            If Not IsNothing(SapConfig) Then
+                SapConfigGuid = Nothing
+            End If
         End If
     End Sub
     ''' <summary>
