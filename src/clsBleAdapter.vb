@@ -52,6 +52,7 @@ Public Class clsBleAdapter
     Private Sub StartBleDeviceWatcher()
         ' Cleared before the new watcher is created, so entries from an earlier scan never mix
         ' with this one.
+        StopBleDeviceWatcher()
         ResultCollection.Clear()
         Dim REQUESTED_PROPERTIES As String() = {"System.Devices.Aep.DeviceAddress", "System.Devices.Aep.IsConnected"}
         ' The query returns only association endpoints that match this protocol ID. Each result
