@@ -705,7 +705,7 @@ Public Class FormInput
                     If pLength <= 0 Or pOffset < 0 Or pSourceValue.Length < pOffset + pLength Then
                         myMatches = Regex.Matches(pSourceValue, rx)
                     Else
-                        pSourceValue.Remove(pOffset + pLength)
+                        pSourceValue = pSourceValue.Remove(pOffset + pLength)
                         Dim myRegex As New Regex(rx)
                         myMatches = myRegex.Matches(pSourceValue, pOffset)
                     End If

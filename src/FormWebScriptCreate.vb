@@ -1039,7 +1039,7 @@ Public Class FormWebScriptCreate
                 If pLength <= 0 Or pOffset < 0 Or pSourceValue.Length < pOffset + pLength Then
                     xResult = Regex.Matches(pSourceValue, xRegex)
                 Else
-                    pSourceValue.Remove(pOffset + pLength)
+                    pSourceValue = pSourceValue.Remove(pOffset + pLength)
                     Dim xRegex2 As New Regex(xRegex)
                     xResult = xRegex2.Matches(pSourceValue, pOffset)
                 End If

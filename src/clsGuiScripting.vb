@@ -432,6 +432,7 @@ Public Class clsGuiScripting
         Scripts(pScriptID).ScriptCommands.Clear()
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(pFileName)
         Dim txtAll As String = sr.ReadToEnd()
+        sr.Close()
         ' Passing vbCrLf to Split turns it into its first character. Lines are therefore split on
         ' the carriage return alone, and every line after the first keeps a leading line feed,
         ' which is stripped from the identifier below.
@@ -445,7 +446,7 @@ Public Class clsGuiScripting
             ' `wnd[0]/usr/txtF`, method `text` and value `X`. `.sendVKey 0` gives method
             ' `sendVKey` with parameters {"0"}.
             Dim isw() As String = sw.Split(New String() {""")"}, StringSplitOptions.None)
-            Dim add() As String = isw(1).Split("=")
+            Dim add() As String = isw(1).Split(New Char() {"="c}, 2)
             Dim identifier As String = isw(0).Replace(vbLf, "").Trim
             Dim method As String = add(0)
             ' Substring(1) drops the dot that follows the closing `")`.
@@ -756,7 +757,7 @@ Public Class clsGuiScripting
                 If pLength <= 0 Or pOffset < 0 Or pValue.Length < pOffset + pLength Then
                     m = Regex.Matches(pValue, regexString)
                 Else
-                    pValue.Remove(pOffset + pLength)
+                    pValue = pValue.Remove(pOffset + pLength)
                     Dim regex1 As New Regex(regexString)
                     m = regex1.Matches(pValue, pOffset)
                 End If
