@@ -57,8 +57,8 @@ Public Class clsPowerShellScript
     End Sub
 
     ''' <summary>
-    ''' Runs synchronously on the caller's thread with a new runspace for each call, and the
-    ''' returned value is always Nothing.
+    ''' Runs synchronously on the caller's thread with a new runspace for each call, and returns
+    ''' a completed task holding the script output (Nothing as result on a script error).
     ''' </summary>
     Public Function ProcessPowerShellScript(scriptText As String, Optional pScriptParameter As Hashtable = Nothing) As Threading.Tasks.Task(Of String)
         Dim runspace As Runspace = Runspaces.RunspaceFactory.CreateRunspace()
@@ -77,12 +77,15 @@ Public Class clsPowerShellScript
             For Each obj In results
                 stringbuilder.AppendLine(obj.ToString)
             Next
+            Return Threading.Tasks.Task.FromResult(stringbuilder.ToString)
         Catch ex As Exception
             ' Script errors appear in a modal message box, which blocks the calling thread until
             ' it is dismissed.
             MsgBox(ex.ToString)
+        Finally
+            runspace.Dispose()
         End Try
-        Return Nothing
+        Return Threading.Tasks.Task.FromResult(Of String)(Nothing)
     End Function
 
     ''' <summary>

@@ -173,6 +173,8 @@ Public Class clsScript
         Catch ex As Exception
             MsgBox(ex.ToString)
             Return Nothing
+        Finally
+            myRunSpace.Dispose()
         End Try
     End Function
 

@@ -111,6 +111,8 @@ Namespace System.Management.Automation.Runspaces
         End Function
         Public Sub Close()
         End Sub
+        Public Sub Dispose()
+        End Sub
     End Class
 
     Public NotInheritable Class RunspaceFactory
