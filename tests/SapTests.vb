@@ -131,7 +131,8 @@ Public Class SapTests
         IO.File.WriteAllText(recording, String.Join(vbCrLf, Enumerable.Repeat("'header", 14).Concat({
             "session.findById(""wnd[0]/usr/ctxtRMMG1-MATNR"").text = ""%VALUE%""",
             "session.findById(""wnd[0]/usr/ctxtRMMG1-MATNR"").caretPosition = 4",
-            "session.findById(""wnd[0]/usr/cntlTREE/shellcont/shell"").doubleClickNode ""%VALUE%""", ""})))
+            "session.findById(""wnd[0]/usr/cntlTREE/shellcont/shell"").doubleClickNode ""%VALUE%""",
+            "session.findById(""wnd[0]/usr/txtNOTE"").text = ""A=B""", ""})))
         Dim scripting As New clsGuiScripting With {.TimeOut = 1}
         scripting.InterpretFile(recording, 0)
         IO.File.Delete(recording)
@@ -149,6 +150,7 @@ Public Class SapTests
         Dim output = SapOutput(Sub() reports = scanner.ProcessCompeleteScan("B2"))
         Assert.Contains("/app/con[0]/ses[0]/wnd[0]/usr/ctxtRMMG1-MATNR.text = ""B2""", output)
         Assert.Contains("shell.doubleClickNode ""B2""", output)
+        Assert.Contains("txtNOTE.text = ""A=B""", output)
         Assert.DoesNotContain("INACTIVE", output)
         Assert.Equal("%VALUE%", scripting.Scripts(0).ScriptCommands(1).Param(0))
         Assert.Equal({"Material displayed", "M3:S800"}, {reports(0).CustomErrorMessage, reports(0).ErrorCode})
@@ -235,6 +237,13 @@ Public Class SapTests
         Click(alter, "ButtonSave")
         Dim parameter = DirectCast(dialog.Result(), clsParameter)
         Assert.Equal({"ctxtRMMG1-MATNR", "wnd[0]/usr/ctxtRMMG1-MATNR", "60", "SAPLMGMM"}, {parameter.ParameterName, parameter.Field, parameter.ParameterDynpro, parameter.ParameterProgram})
+        ' Editing it again and saving keeps the value.
+        Dim edit As New Dialog(Of FormChooseSapGui)(Function() New FormParameterAlter().ShowDialog(parameter, False))
+        OnForm(edit.Form, Sub() Find(Of ListBox)(edit.Form, "ListBoxSessions").SelectedIndex = 0)
+        Click(edit.Form, "ButtonSelect")
+        WaitClosed(edit.Form)
+        Click(WaitFor(Of FormParameterAlter)(), "ButtonSave")
+        Assert.Equal("4711", DirectCast(edit.Result(), clsParameter).ParameterValue)
         SapStandIn.Command("reset")
     End Sub
 

@@ -81,6 +81,11 @@ Public Class ValidationRuleTests
         Assert.Equal({"2:12", "7:345"}, OnForm(test, Function() Find(Of ListView)(test, "ListView1").Items.Cast(Of ListViewItem)().Select(Function(x) x.Text).ToArray()))
         CloseForm(test)
 
+        ' A pattern that is no regular expression is reported, and the dialog stays open.
+        SetText(form, "2t", "(")
+        Click(form, "ButtonSave")
+        Assert.Contains("(", CloseMessageBox())
+        SetText(form, "2t", "^X")
         Click(form, "ButtonSave")
         dialog.Result()
         Assert.Equal({"^A", "^B"}, valids.Select(Function(r) r.ToString()))
