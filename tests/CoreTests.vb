@@ -9,7 +9,7 @@ Public Class CoreTestItem
 End Class
 
 ''' <summary>
-''' Core jobs (issue 3): store, config parameters, generic lists, placeholders, licence screens,
+''' Core jobs: store, config parameters, generic lists, placeholders, licence screens,
 ''' settings, developer window and messages, each from the main window as the program joins them.
 ''' </summary>
 Public Class CoreTests
