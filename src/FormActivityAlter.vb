@@ -225,7 +225,7 @@ Public Class FormActivityAlter
     End Function
 
     Private Sub ButtonAddTransaction_Click(sender As Object, e As EventArgs) Handles ButtonAddTransaction.Click
-        Dim lDataGridViewTransactions As FormTransactionSelect = New FormTransactionSelect()
+        Dim lFormTransactionSelect As FormTransactionSelect = New FormTransactionSelect()
         Dim lTransactions As List(Of clsTransaction)
         If Not IsNothing(DataGridViewTransactions.DataSource) Then
             lTransactions = DataGridViewTransactions.DataSource
@@ -236,8 +236,8 @@ Public Class FormActivityAlter
         ' The selector receives the list the grid is bound to, or an empty list when the grid is
         ' unbound. The chosen item joins this activity in memory and is not written to the store
         ' here.
-        Dim lTransaction As clsTransaction = lDataGridViewTransactions.ShowDialog(lTransactions)
-        lDataGridViewTransactions.Dispose()
+        Dim lTransaction As clsTransaction = lFormTransactionSelect.ShowDialog(lTransactions)
+        lFormTransactionSelect.Dispose()
         If Not IsNothing(lTransaction) Then
 
             _activity.Transactions.Add(lTransaction)
@@ -246,7 +246,7 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddTriger_Click(sender As Object, e As EventArgs) Handles ButtonAddTriger.Click
-        Dim lDataGridViewTriggers As FormTriggerSelect = New FormTriggerSelect()
+        Dim lFormTriggerSelect As FormTriggerSelect = New FormTriggerSelect()
         Dim lTriggers As List(Of clsTrigger)
         If Not IsNothing(DataGridViewTriggers.DataSource) Then
             lTriggers = DataGridViewTriggers.DataSource
@@ -254,8 +254,8 @@ Public Class FormActivityAlter
             lTriggers = New List(Of clsTrigger)
         End If
 
-        Dim lTrigger As clsTrigger = lDataGridViewTriggers.ShowDialog(lTriggers)
-        lDataGridViewTriggers.Dispose()
+        Dim lTrigger As clsTrigger = lFormTriggerSelect.ShowDialog(lTriggers)
+        lFormTriggerSelect.Dispose()
         If Not IsNothing(lTrigger) Then
 
             _activity.Triggers.Add(lTrigger)
@@ -264,7 +264,7 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddBarcode_Click(sender As Object, e As EventArgs) Handles ButtonAddBarcode.Click
-        Dim lDataGridViewBarcodes As FormBarcodeSelect = New FormBarcodeSelect()
+        Dim lFormBarcodeSelect As FormBarcodeSelect = New FormBarcodeSelect()
         Dim lBarcodes As List(Of clsBarcode)
         If Not IsNothing(DataGridViewBarcodes.DataSource) Then
             lBarcodes = DataGridViewBarcodes.DataSource
@@ -272,8 +272,8 @@ Public Class FormActivityAlter
             lBarcodes = New List(Of clsBarcode)
         End If
 
-        Dim lBarcode As clsBarcode = lDataGridViewBarcodes.ShowDialog(lBarcodes)
-        lDataGridViewBarcodes.Dispose()
+        Dim lBarcode As clsBarcode = lFormBarcodeSelect.ShowDialog(lBarcodes)
+        lFormBarcodeSelect.Dispose()
         If Not IsNothing(lBarcode) Then
 
             _activity.Barcodes.Add(lBarcode)
@@ -282,7 +282,7 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddBlePont_Click(sender As Object, e As EventArgs) Handles ButtonAddBlePont.Click
-        Dim lDataGridViewBlePoints As FormBlePointSelect = New FormBlePointSelect()
+        Dim lFormBlePointSelect As FormBlePointSelect = New FormBlePointSelect()
         Dim lBlePoints As List(Of clsBlePoint)
         If Not IsNothing(DataGridViewBlePoints.DataSource) Then
             lBlePoints = DataGridViewBlePoints.DataSource
@@ -290,8 +290,8 @@ Public Class FormActivityAlter
             lBlePoints = New List(Of clsBlePoint)
         End If
 
-        Dim lBlePoint As clsBlePoint = lDataGridViewBlePoints.ShowDialog(lBlePoints)
-        lDataGridViewBlePoints.Dispose()
+        Dim lBlePoint As clsBlePoint = lFormBlePointSelect.ShowDialog(lBlePoints)
+        lFormBlePointSelect.Dispose()
         If Not IsNothing(lBlePoint) Then
 
             _activity.Blepoints.Add(lBlePoint)
@@ -302,9 +302,9 @@ Public Class FormActivityAlter
     Private Sub ButtonEditTransaction_Click(sender As Object, e As EventArgs) Handles ButtonEditTransaction.Click
         Dim lTransaction As clsTransaction = GetSelectedTransaction()
         If Not IsNothing(lTransaction) Then
-            Dim lDataGridViewTransactions As FormTransactionAlter = New FormTransactionAlter
-            Dim lNewTransaction As clsTransaction = lDataGridViewTransactions.ShowDialog(lTransaction, False)
-            lDataGridViewTransactions.Dispose()
+            Dim lFormTransactionAlter As FormTransactionAlter = New FormTransactionAlter
+            Dim lNewTransaction As clsTransaction = lFormTransactionAlter.ShowDialog(lTransaction, False)
+            lFormTransactionAlter.Dispose()
             ' The entry is replaced only when the dialog returns an object that Equals the
             ' original. IndexOf uses the same comparison to find its position.
             If Not IsNothing(lNewTransaction) = True And lTransaction.Equals(lNewTransaction) Then
@@ -327,9 +327,9 @@ Public Class FormActivityAlter
     Private Sub ButtonEditTrigger_Click(sender As Object, e As EventArgs) Handles ButtonEditTrigger.Click
         Dim lTrigger As clsTrigger = GetSelectedTrigger()
         If Not IsNothing(lTrigger) Then
-            Dim lDataGridViewTriggers As FormTriggerAlter = New FormTriggerAlter
-            Dim lNewTrigger As clsTrigger = lDataGridViewTriggers.ShowDialog(lTrigger, False)
-            lDataGridViewTriggers.Dispose()
+            Dim lFormTriggerAlter As FormTriggerAlter = New FormTriggerAlter
+            Dim lNewTrigger As clsTrigger = lFormTriggerAlter.ShowDialog(lTrigger, False)
+            lFormTriggerAlter.Dispose()
             If Not IsNothing(lNewTrigger) = True And lTrigger.Equals(lNewTrigger) Then
                 Dim lIndex As Integer = _activity.Triggers.IndexOf(lTrigger)
                 If lIndex > -1 Then
@@ -350,9 +350,9 @@ Public Class FormActivityAlter
     Private Sub ButtonEditBarcode_Click(sender As Object, e As EventArgs) Handles ButtonEditBarcode.Click
         Dim lBarcode As clsBarcode = GetSelectedBarcode()
         If Not IsNothing(lBarcode) Then
-            Dim lDataGridViewBarcodes As FormBarcodeAlter = New FormBarcodeAlter
-            Dim lNewBarcode As clsBarcode = lDataGridViewBarcodes.ShowDialog(lBarcode, False)
-            lDataGridViewBarcodes.Dispose()
+            Dim lFormBarcodeAlter As FormBarcodeAlter = New FormBarcodeAlter
+            Dim lNewBarcode As clsBarcode = lFormBarcodeAlter.ShowDialog(lBarcode, False)
+            lFormBarcodeAlter.Dispose()
             If Not IsNothing(lNewBarcode) = True And lBarcode.Equals(lNewBarcode) Then
                 Dim lIndex As Integer = _activity.Barcodes.IndexOf(lBarcode)
                 If lIndex > -1 Then
@@ -371,9 +371,9 @@ Public Class FormActivityAlter
     Private Sub ButtonEditBlePoint_Click(sender As Object, e As EventArgs) Handles ButtonEditBlePoint.Click
         Dim lBlePoint As clsBlePoint = GetSelectedBlePoint()
         If Not IsNothing(lBlePoint) Then
-            Dim lDataGridViewBlePoints As FormBlePointAlter = New FormBlePointAlter
-            Dim lNewBlePoint As clsBlePoint = lDataGridViewBlePoints.ShowDialog(lBlePoint, False)
-            lDataGridViewBlePoints.Dispose()
+            Dim lFormBlePointAlter As FormBlePointAlter = New FormBlePointAlter
+            Dim lNewBlePoint As clsBlePoint = lFormBlePointAlter.ShowDialog(lBlePoint, False)
+            lFormBlePointAlter.Dispose()
             If Not IsNothing(lNewBlePoint) = True And lBlePoint.Equals(lNewBlePoint) Then
                 Dim lIndex As Integer = _activity.Blepoints.IndexOf(lBlePoint)
                 If lIndex > -1 Then
@@ -477,10 +477,10 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddNewTransaction_Click(sender As Object, e As EventArgs) Handles ButtonAddNewTransaction.Click
-        Dim lDataGridViewTransactions As FormTransactionAlter = New FormTransactionAlter
+        Dim lFormTransactionAlter As FormTransactionAlter = New FormTransactionAlter
         ' Passing Nothing with True asks the edit form to create a new item.
-        Dim lTransaction As clsTransaction = lDataGridViewTransactions.ShowDialog(Nothing, True)
-        lDataGridViewTransactions.Dispose()
+        Dim lTransaction As clsTransaction = lFormTransactionAlter.ShowDialog(Nothing, True)
+        lFormTransactionAlter.Dispose()
         If Not IsNothing(lTransaction) Then
             ' A newly created item is written to the store at once. It stays there even if this
             ' activity dialog is later cancelled.
@@ -491,9 +491,9 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddNewTrigger_Click(sender As Object, e As EventArgs) Handles ButtonAddNewTrigger.Click
-        Dim lDataGridViewTriggers As FormTriggerAlter = New FormTriggerAlter
-        Dim lTrigger As clsTrigger = lDataGridViewTriggers.ShowDialog(Nothing, True)
-        lDataGridViewTriggers.Dispose()
+        Dim lFormTriggerAlter As FormTriggerAlter = New FormTriggerAlter
+        Dim lTrigger As clsTrigger = lFormTriggerAlter.ShowDialog(Nothing, True)
+        lFormTriggerAlter.Dispose()
         If Not IsNothing(lTrigger) Then
             XmlObject(Of clsTrigger).Save(lTrigger)
             _activity.Triggers.Add(lTrigger)
@@ -502,9 +502,9 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddNewBarcode_Click(sender As Object, e As EventArgs) Handles ButtonAddNewBarcode.Click
-        Dim lDataGridViewBarcodes As FormBarcodeAlter = New FormBarcodeAlter
-        Dim lBarcode As clsBarcode = lDataGridViewBarcodes.ShowDialog(Nothing, True)
-        lDataGridViewBarcodes.Dispose()
+        Dim lFormBarcodeAlter As FormBarcodeAlter = New FormBarcodeAlter
+        Dim lBarcode As clsBarcode = lFormBarcodeAlter.ShowDialog(Nothing, True)
+        lFormBarcodeAlter.Dispose()
         If Not IsNothing(lBarcode) Then
             XmlObject(Of clsBarcode).Save(lBarcode)
             _activity.Barcodes.Add(lBarcode)
@@ -513,9 +513,9 @@ Public Class FormActivityAlter
     End Sub
 
     Private Sub ButtonAddNewBlePoint_Click(sender As Object, e As EventArgs) Handles ButtonAddNewBlePoint.Click
-        Dim lDataGridViewBlePoints As FormBlePointAlter = New FormBlePointAlter
-        Dim lBlePoint As clsBlePoint = lDataGridViewBlePoints.ShowDialog(Nothing, True)
-        lDataGridViewBlePoints.Dispose()
+        Dim lFormBlePointAlter As FormBlePointAlter = New FormBlePointAlter
+        Dim lBlePoint As clsBlePoint = lFormBlePointAlter.ShowDialog(Nothing, True)
+        lFormBlePointAlter.Dispose()
         If Not IsNothing(lBlePoint) Then
             XmlObject(Of clsBlePoint).Save(lBlePoint)
             _activity.Blepoints.Add(lBlePoint)

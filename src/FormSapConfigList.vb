@@ -77,7 +77,7 @@ Public Class FormSapConfigList
     End Sub
 
     Private Sub ButtonEditSapConfig_Click(sender As Object, e As EventArgs) Handles ButtonEditSapConfig.Click
-        Dim frmPrintConfigAlter As FormSapConfigAlter = New FormSapConfigAlter()
+        Dim frmSapConfigAlter As FormSapConfigAlter = New FormSapConfigAlter()
         Dim selectedItem As SapConfig
         Dim resultItem As SapConfig
 
@@ -91,7 +91,7 @@ Public Class FormSapConfigList
         End If
 
         ' A Nothing result means the edit was cancelled: nothing is saved and no event is raised.
-        resultItem = frmPrintConfigAlter.ShowDialog(selectedItem, False)
+        resultItem = frmSapConfigAlter.ShowDialog(selectedItem, False)
 
         If Not IsNothing(resultItem) Then
             XmlObject(Of SapConfig).Save(resultItem)
@@ -102,12 +102,12 @@ Public Class FormSapConfigList
     End Sub
 
     Private Sub ButtonNewSapConfig_Click(sender As Object, e As EventArgs) Handles ButtonNewSapConfig.Click
-        Dim frmPrintConfigAlter As FormSapConfigAlter = New FormSapConfigAlter()
+        Dim frmSapConfigAlter As FormSapConfigAlter = New FormSapConfigAlter()
         Dim selectedItem As SapConfig = New SapConfig()
         Dim resultItem As SapConfig
         selectedItem.ConfigName = SetNewName()
 
-        resultItem = frmPrintConfigAlter.ShowDialog(selectedItem, False)
+        resultItem = frmSapConfigAlter.ShowDialog(selectedItem, False)
         If Not IsNothing(resultItem) Then
             XmlObject(Of SapConfig).Save(resultItem)
             RaiseEvent ItemChanged(Me, EventArgs.Empty)
