@@ -18,8 +18,8 @@ Public Class FormParameterAlter
     Public Function ShowDialog(pParameter As clsParameter, Optional pNewParameter As Boolean = False) As clsParameter
         ComboBoxParameterType.Items.Clear()
         ' The list is cleared first so reusing the form does not add the types twice.
-        For Each Illustration As Object In [Enum].GetValues(GetType(clsParameter.ParameterTypes))
-            ComboBoxParameterType.Items.Add(Illustration)
+        For Each parameterType As Object In [Enum].GetValues(GetType(clsParameter.ParameterTypes))
+            ComboBoxParameterType.Items.Add(parameterType)
         Next
 
         'load or create new parameter to fetch the changes
@@ -86,8 +86,8 @@ Public Class FormParameterAlter
         ' fields and save to XML itself.
         _show = True
         ComboBoxParameterType.Items.Clear()
-        For Each Illustration As Object In [Enum].GetValues(GetType(clsParameter.ParameterTypes))
-            ComboBoxParameterType.Items.Add(Illustration)
+        For Each parameterType As Object In [Enum].GetValues(GetType(clsParameter.ParameterTypes))
+            ComboBoxParameterType.Items.Add(parameterType)
         Next
 
         'load or create new parameter to fetch the changes

@@ -96,9 +96,9 @@ Public Class FormTransactionAlter
     End Sub
 
     Private Sub ButtonMessageHandling_Click()
-        Dim FormOptionsTemp As New FormTransactionMessageHandling
-        Dim resultMessageHandlings = FormOptionsTemp.ShowDialog(_transaction.MessageHandlingList)
-        FormOptionsTemp.Dispose()
+        Dim FormMessageHandlingTemp As New FormTransactionMessageHandling
+        Dim resultMessageHandlings = FormMessageHandlingTemp.ShowDialog(_transaction.MessageHandlingList)
+        FormMessageHandlingTemp.Dispose()
         ' A Nothing result leaves the current message handling list unchanged.
         If Not IsNothing(resultMessageHandlings) Then
             _transaction.MessageHandlingList = resultMessageHandlings
