@@ -60,8 +60,9 @@ Public Class ValidationRuleTests
         Dim valids As New List(Of Regex) From {New Regex("^A")}
         Dim faulties As New List(Of Regex)
         Dim dialog As New Dialog(Of FormRegEx)(Function()
-                                                    Dim regEx As New FormRegEx
-                                                    regEx.ShowDialog(valids, faulties)
+                                                    Using regEx As New FormRegEx
+                                                        regEx.ShowDialog(valids, faulties)
+                                                    End Using
                                                     Return Nothing
                                                 End Function)
         Dim form = dialog.Form
@@ -84,7 +85,10 @@ Public Class ValidationRuleTests
         ' A pattern that is no regular expression is reported, and the dialog stays open.
         SetText(form, "2t", "(")
         Click(form, "ButtonSave")
-        Assert.Contains("(", CloseMessageBox())
+        Dim box = WaitForMessageBox()
+        Assert.Contains("(", MessageText(box))
+        CloseForm(box)
+        OnForm(form, Sub() box.Dispose())
         SetText(form, "2t", "^X")
         Click(form, "ButtonSave")
         dialog.Result()
