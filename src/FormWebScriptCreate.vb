@@ -114,9 +114,7 @@ Public Class FormWebScriptCreate
             _webScript.Timeout = Convert.ToInt32(Convert.ToDecimal(TextBoxTimeout.Text))
             _webScript.Source = TextBoxSource.Text
 
-            If Not IsNothing(_bindingListControlElement) Then
-                _webScript.ControlElements = _bindingListControlElement.ToList()
-            End If
+            ' The steps were set by Save; FormClosing has already released their list.
             xResult = _webScript
         End If
         Return xResult
