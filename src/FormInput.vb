@@ -397,7 +397,9 @@ Public Class FormInput
             _soapCounter += 1
             If (_soapCounter > maxCallsTest) Then
                 Dim limit As New ExecuteReport(False, ExecuteReport.ExecuteErrorType.Other, ExecuteReport.ErrorType2.ErrorM, "Test Licence: limit reached.")
-                _results.Add(New GlobalModule.ScanResult With {.TimeStamp = Now, .Message = limit})
+                SyncLock _results
+                    _results.Add(New GlobalModule.ScanResult With {.TimeStamp = Now, .Message = limit})
+                End SyncLock
                 Return limit
             End If
         End If
@@ -406,7 +408,9 @@ Public Class FormInput
                 Me.Invoke(Sub() Me.ListBoxMessages.Items.Add("Received input (SOAP): " + pScan))
                 Dim scan As New Scan With {.mx = pScan, .ScannerType = clsScanner.ScannerTypes.SOAP, .TimeStamp = Now}
                 Dim reports = If(_scanners(iScanner).ProcessCompeleteScan(pScan, SapInfoList), New List(Of ExecuteReport))
-                reports.ForEach(Sub(report) _results.Add(New GlobalModule.ScanResult With {.Scan = scan, .TimeStamp = Now, .Message = report}))
+                SyncLock _results
+                    reports.ForEach(Sub(report) _results.Add(New GlobalModule.ScanResult With {.Scan = scan, .TimeStamp = Now, .Message = report}))
+                End SyncLock
                 Return reports.FirstOrDefault()
             End If
         Next
@@ -439,7 +443,9 @@ Public Class FormInput
         If savedScans.Count > 0 AndAlso Not Lizenz.Licensed And (_soapCounter > maxCallsTest) Then
             MsgBox("Test Licence: limit reached.")
         Else
-            Me._pendingScans.AddRange(savedScans)
+            SyncLock Me._pendingScans
+                Me._pendingScans.AddRange(savedScans)
+            End SyncLock
 
             For i As Integer = 0 To savedScans.Count - 1
                 Me.ListBoxMessages.Items.Add("SOAP Scan: " + savedScans.Item(i).mx + " from " + savedScans.Item(i).Sender)
@@ -469,7 +475,9 @@ Public Class FormInput
             Me.ListBoxMessages.Items.Add("Received input: " + TextBoxInput.Text)
             Me.ListBoxMessages.SelectedIndex = Me.ListBoxMessages.Items.Count - 1
             Dim scan As New Scan With {.mx = TextBoxInput.Text, .ScannerType = clsScanner.ScannerTypes.Generic, .Sender = "Generic", .TimeStamp = DateAndTime.Now}
-            Me._pendingScans.Add(scan)
+            SyncLock Me._pendingScans
+                Me._pendingScans.Add(scan)
+            End SyncLock
             TextBoxInput.Text = ""
         Else
             Me.ListBoxMessages.Items.Add("Timedifference too large: " + TextBoxInput.Text)
@@ -487,7 +495,7 @@ Public Class FormInput
         Dim scans As List(Of Scan) = bgwParam.scans
         Do
             Threading.Thread.Sleep(50)
-            If e.Cancel Then
+            If Me.BackgroundWorker1.CancellationPending Then
                 If scans.Count <= 0 Then
                     Exit Do
                 End If
@@ -511,14 +519,18 @@ Public Class FormInput
                                 result.TimeStamp = CDate(DateAndTime.Now.ToString)
                                 result.Scan = scans(0)
                                 result.Message = report
-                                bgwParam.results.Add(result)
+                                SyncLock bgwParam.results
+                                    bgwParam.results.Add(result)
+                                End SyncLock
                             Next
                         End If
                     Next
                 Catch ex As Exception
                     GlobalModule.MLog(ex, "BackgroundWorker1_DoWork")
                 End Try
-                scans.RemoveAt(0)
+                SyncLock scans
+                    scans.RemoveAt(0)
+                End SyncLock
                 Me.Invoke(Sub() Me.LabelPendingScansStatus.Text = scans.Count.ToString)
             End If
         Loop
@@ -1261,9 +1273,12 @@ Public Class FormInput
                     Me.ListBoxMessages.Items.RemoveAt(0)
                 End If
                 Me.ListBoxMessages.SelectedIndex = Me.ListBoxMessages.Items.Count - 1
-                Me._results.RemoveAt(0)
+                SyncLock Me._results
+                    Me._results.RemoveAt(0)
+                End SyncLock
             End If
-            If Not Me.BackgroundWorker1.IsBusy Then
+            ' A worker that closing the window has stopped is not started again.
+            If Not Me.BackgroundWorker1.IsBusy AndAlso Not Me.BackgroundWorker1.CancellationPending Then
                 Dim bgwParam As BGWStruct = New BGWStruct
                 bgwParam.scans = Me._pendingScans
                 bgwParam.scanners = _scanners

@@ -458,7 +458,9 @@ Public Class FormProcessInput
             s.ScannerType = clsScanner.ScannerTypes.Generic
             s.Sender = "Generic"
             s.TimeStamp = Now
-            _pendingScans.Add(s)
+            SyncLock _pendingScans
+                _pendingScans.Add(s)
+            End SyncLock
 
             TextBoxInput.Text = ""
         Else
@@ -502,7 +504,9 @@ Public Class FormProcessInput
         If Not Lizenz.Licensed And _soapCounter > 100 Then
             MsgBox("Licence limit reached.")
         Else
-            _pendingScans.AddRange(soapScans)
+            SyncLock _pendingScans
+                _pendingScans.AddRange(soapScans)
+            End SyncLock
 
             For i = 0 To soapScans.Count - 1
                 ListBox1.Items.Add("SOAP Scan: " + soapScans(i).mx + " from " + soapScans(i).Sender)
@@ -550,7 +554,7 @@ Public Class FormProcessInput
         Dim scans As List(Of Scan) = ws.scans
         Do
             Threading.Thread.Sleep(50)
-            If e.Cancel Then
+            If BackgroundWorker1.CancellationPending Then
                 'Check if there are scans pending and ask the operator if he's sure he wants to exit the application
                 If scans.Count > 0 Then
                     If CBool(Invoke(Function()
@@ -580,11 +584,15 @@ Public Class FormProcessInput
                             scanresult.Scan = scans(0)
                             scanresult.Message = er
 
-                            ws.results.Add(scanresult)
+                            SyncLock ws.results
+                                ws.results.Add(scanresult)
+                            End SyncLock
                         Next
                     End If
                 Next
-                scans.RemoveAt(0)
+                SyncLock scans
+                    scans.RemoveAt(0)
+                End SyncLock
 
                 ' Label updates must run on the UI thread, so the worker marshals them through
                 ' Invoke.
@@ -875,7 +883,9 @@ Public Class FormProcessInput
             Else
                 ListBox1.Items.Add(_results(0).Message.CustomErrorMessage)
             End If
-            _results.RemoveAt(0)
+            SyncLock _results
+                _results.RemoveAt(0)
+            End SyncLock
         End If
     End Sub
 End Class

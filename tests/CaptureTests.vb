@@ -71,6 +71,21 @@ Public Class CaptureTests
                       End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Closes a capture or test-input window: its scan worker stops, so a scan queued afterwards
+    ''' stays in the list.
+    ''' </summary>
+    Private Shared Sub ClosingStopsTheWorker(pForm As Form)
+        CloseForm(pForm)
+        Threading.Thread.Sleep(500)
+        Dim pending = DirectCast(pForm.GetType().GetField("_pendingScans", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pForm), List(Of Scan))
+        SyncLock pending
+            pending.Add(New Scan With {.mx = "4711", .ScannerType = clsScanner.ScannerTypes.Generic})
+        End SyncLock
+        Threading.Thread.Sleep(1000)
+        Assert.Single(pending)
+    End Sub
+
     Private Shared Function WaitForLine(pForm As Form, pListName As String, pLine As String) As List(Of String)
         Return ReadUntil(pForm, Function() Find(Of ListBox)(pForm, pListName).Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToList(),
                          Function(x) x.Contains(pLine))
@@ -144,6 +159,7 @@ Public Class CaptureTests
         ScanByKeyboard(capture, "4711")
         Dim lines = WaitForLine(capture, "ListBoxMessages", NoValidRule)
         Assert.Equal({"Received input: 4711", NoValidRule}, lines.Skip(lines.IndexOf("Received input: 4711")))
+        ClosingStopsTheWorker(capture)
     End Sub
 
     <Fact>
@@ -334,11 +350,15 @@ Public Class CaptureTests
         _main = StartMain()
         OnForm(_main, Sub() _main.ToolStripButtonDeveloper.PerformClick())
         Dim developer = WaitFor(Of FormMain)()
-        developer.BeginInvoke(Sub() Find(Of Button)(developer, "ButtonTestInput").PerformClick())
+        ' Posted through the main window, on the same thread: Mono can lose a call posted to a window just shown.
+        _main.BeginInvoke(Sub() Find(Of Button)(developer, "ButtonTestInput").PerformClick())
         Dim test = WaitFor(Of FormProcessInput)()
+        ' Load ends by starting Timer2; before that it would reset "Max. time diff".
+        ReadUntil(test, Function() test.Timer2.Enabled, Function(x) x)
         For Each scan In {"4711", "9123"}
             ScanByKeyboard(test, scan)
         Next
         Assert.Contains(NoValidRule, WaitForLine(test, "ListBox1", "Invalid BatchInput"))
+        ClosingStopsTheWorker(test)
     End Sub
 End Class
