@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Dialog for editing one activity: its name and comment, plus its transactions, triggers, command
 ''' barcodes and BLE points. The grids are bound straight to the activity's lists, so add, remove
-''' and edit change those lists in place.
+''' and edit change those lists in place; Cancel in ShowDialog puts the lists back as they were.
 ''' </summary>
 Public Class FormActivityAlter
     Private _activity As clsActivity = Nothing
@@ -43,11 +43,16 @@ Public Class FormActivityAlter
             RichTextBoxActivityName.Text = lNewActivity & lNrNewActivity.ToString
         End If
 
+        ' Add and remove change the activity's own lists, so Cancel puts these copies back.
+        Dim lTransactions = _activity?.Transactions.ToList()
+        Dim lTriggers = _activity?.Triggers.ToList()
+        Dim lBarcodes = _activity?.Barcodes.ToList()
+        Dim lBlePoints = _activity?.Blepoints.ToList()
         MyBase.ShowDialog()
 
         ' The dialog has closed by now. _canceled starts True and only the Save button clears it,
         ' so closing with Cancel or the window's close box returns Nothing and leaves the
-        ' activity's fields unchanged.
+        ' activity as it was.
         If Not IsNothing(_activity) And Not (_canceled) Then
             _activity.ActivityName = RichTextBoxActivityName.Text
             _activity.Comment = RichTextBoxComment.Text
@@ -59,6 +64,12 @@ Public Class FormActivityAlter
             _activity.Blepoints = DataGridViewBlePoints.DataSource
             Return _activity
         Else
+            If Not IsNothing(_activity) Then
+                _activity.Transactions = lTransactions
+                _activity.Triggers = lTriggers
+                _activity.Barcodes = lBarcodes
+                _activity.Blepoints = lBlePoints
+            End If
             Return Nothing
         End If
 

@@ -219,6 +219,16 @@ Public Class FormTransactionAlter
         End If
 
 
+        ' The type combo and the dialogs below write into _transaction while this one is open, so
+        ' Cancel puts back what it held.
+        Dim lTransactionType = _transaction.TransactionType
+        Dim lBatchInput = _transaction.BatchInput
+        Dim lGuiScripting = _transaction.GuiScripting
+        Dim lPowerShellScript = _transaction.PowerShellScript
+        Dim lWebScript = _transaction.WebScript
+        Dim lMessageHandlingList = _transaction.MessageHandlingList
+        Dim lRegExValids = _transaction.RegExValids
+        Dim lRegExFaulty = _transaction.RegExFaulty
         ' This blocks until the form closes. The fields are copied back only if Save cleared
         ' _canceled.
         ShowDialog()
@@ -228,6 +238,14 @@ Public Class FormTransactionAlter
             _transaction.Comment = RichTextBoxComment.Text
             Return _transaction
         Else
+            _transaction.TransactionType = lTransactionType
+            _transaction.BatchInput = lBatchInput
+            _transaction.GuiScripting = lGuiScripting
+            _transaction.PowerShellScript = lPowerShellScript
+            _transaction.WebScript = lWebScript
+            _transaction.MessageHandlingList = lMessageHandlingList
+            _transaction.RegExValids = lRegExValids
+            _transaction.RegExFaulty = lRegExFaulty
             Return Nothing
         End If
     End Function

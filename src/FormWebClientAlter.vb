@@ -55,6 +55,9 @@ Public Class FormWebClientAlter
             RichTextBoxWebServiceName.Text = pWebServiceName & pNr.ToString
         End If
 
+        ' The grids edit the client's own parameters, so Cancel puts back these copies.
+        Dim lParametersSend = _webClient?.ParametersSend?.Select(Function(x) New clsClientSendParameter With {.GUID = x.GUID, .Comment = x.Comment, .Name = x.Name, .Value = x.Value, .Offset = x.Offset, .Length = x.Length}).ToList()
+        Dim lParametersReceive = _webClient?.ParametersReceive?.Select(Function(x) New clsClientReceiveParameter With {.GUID = x.GUID, .Comment = x.Comment, .Name = x.Name, .Value = x.Value, .Show = x.Show}).ToList()
         ' Blocks until the form closes, so the copy-back below sees the final field values and
         ' _canceled.
         MyBase.ShowDialog()
@@ -70,6 +73,10 @@ Public Class FormWebClientAlter
             _webClient.ParametersSend = _bindingListSendWebClientLine.ToList()
             _webClient.ParametersReceive = _bindingListReceiveWebClientLine.ToList()
             Return _webClient
+        End If
+        If Not IsNothing(_webClient) Then
+            _webClient.ParametersSend = lParametersSend
+            _webClient.ParametersReceive = lParametersReceive
         End If
         Return Nothing
     End Function

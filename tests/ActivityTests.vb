@@ -24,6 +24,18 @@ Public Class ActivityTests
             Click(alter, "ButtonSave")
             Dim stored = ReadUntil(list, Function() XmlObject(Of clsActivity).LoadAll().FirstOrDefault(Function(a) a.ActivityName = "Activity test"), Function(a) a IsNot Nothing)
             Assert.Equal({barcode.GUID}, stored.BarcodeGUIDs)
+
+            ' Removing the barcode and then cancelling leaves the activity's list as it was.
+            Dim edit As New Dialog(Of FormActivityAlter)(Function() New FormActivityAlter().ShowDialog(stored, False))
+            OnForm(edit.Form, Sub()
+                                  Find(Of TabControl)(edit.Form, "TabControlBlePonts").SelectedTab = Find(Of Button)(edit.Form, "ButtonRemoveBarcode").Parent
+                                  Find(Of DataGridView)(edit.Form, "DataGridViewBarcodes").Rows(0).Selected = True
+                              End Sub)
+            Click(edit.Form, "ButtonRemoveBarcode")
+            Assert.Equal("Removed successfully.", CloseMessageBox())
+            Click(edit.Form, "ButtonCancel")
+            Assert.Null(edit.Result())
+            Assert.Equal({barcode.GUID}, stored.Barcodes.Select(Function(b) b.GUID))
             XmlObject(Of clsActivity).Delete(stored)
         Finally
             CloseForm(list)
@@ -76,6 +88,16 @@ Public Class ActivityTests
         Finally
             XmlObject(Of clsScript).Delete(script)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TransactionEditorCancelKeepsTheType()
+        Dim transaction As New clsTransaction With {.TransactionName = "Cancel test", .TransactionType = clsTransaction.TransactionTypes.BatchInput}
+        Dim edit As New Dialog(Of FormTransactionAlter)(Function() New FormTransactionAlter().ShowDialog(transaction, False))
+        OnForm(edit.Form, Sub() Find(Of ComboBox)(edit.Form, "ComboBoxTransactionType").Text = "PowerShell")
+        Click(edit.Form, "ButtonCancel")
+        Assert.Null(edit.Result())
+        Assert.Equal(clsTransaction.TransactionTypes.BatchInput, transaction.TransactionType)
     End Sub
 
     <Fact>
