@@ -260,6 +260,13 @@ Public Class FormGuidedConfiguration
 
     Private Sub ComboBoxMethod_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxMethod.SelectedIndexChanged
         ComboBoxMethod.BackColor = Color.LightGreen
+        ' The input step belongs to the method, so a new method has to define it again, and the
+        ' receiving option is picked again after it.
+        check2 = False
+        ButtonFinish.Enabled = False
+        ComboBoxReceivingVia.SelectedIndex = -1
+        PictureBoxDefineBatchInput.Image = My.Resources.box
+        PictureBoxDefineBatchInput.BackColor = Color.Empty
         If ComboBoxMethod.Text = "Batch Input" Then
             ButtonDefineSAPConfig.Enabled = True
             ButtonDefineInput.Text = "Define Batch-Input"
