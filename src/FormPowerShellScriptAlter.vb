@@ -480,14 +480,20 @@ Public Class FormPowerShellScriptAlter
         ' their path.
         If fileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             If (fileDialog.FileName <> "") Then
-                _pathToPowerShellScript = fileDialog.FileName
-                Dim fs As IO.FileStream = New IO.FileStream(fileDialog.FileName, IO.FileMode.Create)
-                Dim sw As IO.StreamWriter = New IO.StreamWriter(fs)
+                ' A file that cannot be written is reported on this thread, which has no handler of
+                ' its own, and the path stays as on cancel.
+                Try
+                    Dim fs As IO.FileStream = New IO.FileStream(fileDialog.FileName, IO.FileMode.Create)
+                    Dim sw As IO.StreamWriter = New IO.StreamWriter(fs)
 
-                For Each s As String In _richTextBoxStringList
-                    sw.WriteLine(s)
-                Next
-                sw.Close()
+                    For Each s As String In _richTextBoxStringList
+                        sw.WriteLine(s)
+                    Next
+                    sw.Close()
+                    _pathToPowerShellScript = fileDialog.FileName
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             End If
         End If
         finished = True

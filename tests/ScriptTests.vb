@@ -98,6 +98,23 @@ Public Class ScriptTests
             Assert.Equal("Edited", returned?.PowerShellScriptName)
             Assert.Equal("'new'", File.ReadAllText(ps1).Trim())
             Assert.Equal("Edited", XmlObject(Of clsScript).Load(script.GUID).PowerShellScriptName)
+
+            ' Save As to a place that cannot be written is reported, and the script keeps its file.
+            returned = Nothing
+            editor = StartAndWaitFor(Of FormPowerShellScriptAlter)(Sub() returned = New FormPowerShellScriptAlter().ShowDialog(script, False, Nothing))
+            Click(editor, "ButtonSaveAs")
+            Dim saveAs As Form = Nothing
+            WaitUntil(Function()
+                          saveAs = OpenForms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+                          Return saveAs IsNot Nothing
+                      End Function)
+            Dim fileDialog = saveAs.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(saveAs)
+            Dim dialogControl = Function(pName As String) DirectCast(GetType(FileDialog).GetField(pName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fileDialog), Control)
+            OnForm(saveAs, Sub() dialogControl("fileNameComboBox").Text = "/proc/ScanTX-test.ps1")
+            saveAs.BeginInvoke(Sub() DirectCast(dialogControl("openSaveButton"), Button).PerformClick())
+            Assert.Contains("/proc/ScanTX-test.ps1", CloseMessageBox())
+            WaitUntil(Function() returned IsNot Nothing, 10)
+            Assert.Equal(ps1, returned?.PathToPowerShellScript)
         Finally
             XmlObject(Of clsScript).Delete(script)
         End Try

@@ -42,7 +42,7 @@ Public Module UI
         Throw New TimeoutException("No " & pType.Name & " opened.")
     End Function
 
-    Private Function OpenForms() As List(Of Form)
+    Public Function OpenForms() As List(Of Form)
         Try
             Return Application.OpenForms.Cast(Of Form)().ToList()
         Catch ex As InvalidOperationException
