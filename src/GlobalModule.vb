@@ -197,7 +197,7 @@ Module GlobalModule
         If Integer.TryParse(CPread(CPName, DefaultValue), val) Then Return val Else Return DefaultValue
     End Function
     Public Function CPreadBool(CPName As String, Optional DefaultValue As Boolean = False) As Boolean
-        Dim val As String = CPread(CPName, DefaultValue)
+        Dim val As String = CPread(CPName, If(DefaultValue, "X", ""))
         If val = "X" Then Return True
         If val = "TRUE" Then Return True
         If val = "YES" Then Return True

@@ -260,7 +260,7 @@ Public Class Sap
 
     End Function
 
-    Public ReadOnly Property Connection() As String
+    Public ReadOnly Property Connection() As Object
         Get
             Return _sapconnection
         End Get

@@ -130,8 +130,10 @@ Public Class SocketListener
     Private Sub StringErhalten(pSocket As Socket, pText As String)
         If IsAnfrage(pText) Then
             RaiseEvent OnAnfrage(Me, New ModuleWebService.AnfrageEventArgs(pSocket, pText))
+            RaiseEvent IDataListener_OnAnfrage(Me, New ModuleWebService.AnfrageEventArgs(pSocket, pText))
         Else
             RaiseEvent BarcodeScanned(Me, New ModuleWebService.BarcodeEventArgs(pText), pSocket)
+            RaiseEvent IDataListener_BarcodeScanned(Me, New ModuleWebService.BarcodeEventArgs(pText), pSocket)
         End If
     End Sub
     Private Function IsAnfrage(pText As String) As Boolean

@@ -83,8 +83,8 @@ Public Class frmSelectConversion
 
     Private Sub btnRegExN_Click(sender As Object, e As EventArgs) Handles btnRegExN.Click
         ' The box holds a 1-based match number, but the token carries the 0-based index, e.g. "3"
-        ' gives "%SCAN:REGEX:2%". Numbers below 1 are reset to 1.
-        Dim ix As Integer = txtRegExN.Text - 1
+        ' gives "%SCAN:REGEX:2%". Numbers below 1, and a box without a number, are reset to 1.
+        Dim ix As Integer = Val(txtRegExN.Text) - 1
         If ix < 0 Then
             MsgBox("First Match number = 1")
             txtRegExN.Text = 1 : ix = 0

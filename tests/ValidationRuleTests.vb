@@ -117,7 +117,9 @@ Public Class ValidationRuleTests
         Dim conversion As frmSelectConversion = Nothing
         Dim dialog As New Dialog(Of frmSelectConversion)(Function()
                                                               conversion = New frmSelectConversion
-                                                              conversion.ShowDialog(0, 0)
+                                                              Using conversion
+                                                                  conversion.ShowDialog(0, 0)
+                                                              End Using
                                                               Return Nothing
                                                           End Function)
         SetText(dialog.Form, "txtRegEx", "[0-9]+")
@@ -125,5 +127,19 @@ Public Class ValidationRuleTests
         Click(dialog.Form, "btnRegExN")
         dialog.Result()
         Assert.Equal({"%SCAN:REGEX:2%", "[0-9]+"}, {conversion.contype, conversion.regextxt})
+
+        ' A match number box without a number starts again at the first match.
+        Dim again As New Dialog(Of frmSelectConversion)(Function()
+                                                            conversion = New frmSelectConversion
+                                                            Using conversion
+                                                                conversion.ShowDialog(0, 0)
+                                                            End Using
+                                                            Return Nothing
+                                                        End Function)
+        SetText(again.Form, "txtRegExN", "")
+        Click(again.Form, "btnRegExN")
+        Assert.Equal("First Match number = 1", CloseMessageBox())
+        again.Result()
+        Assert.Equal("%SCAN:REGEX:0%", conversion.contype)
     End Sub
 End Class
