@@ -25,16 +25,18 @@ Public Class ActivityTests
             Dim stored = ReadUntil(list, Function() XmlObject(Of clsActivity).LoadAll().FirstOrDefault(Function(a) a.ActivityName = "Activity test"), Function(a) a IsNot Nothing)
             Assert.Equal({barcode.GUID}, stored.BarcodeGUIDs)
 
-            ' Removing the barcode and then cancelling leaves the activity's list as it was.
-            Dim edit As New Dialog(Of FormActivityAlter)(Function() New FormActivityAlter().ShowDialog(stored, False))
-            OnForm(edit.Form, Sub()
-                                  Find(Of TabControl)(edit.Form, "TabControlBlePonts").SelectedTab = Find(Of Button)(edit.Form, "ButtonRemoveBarcode").Parent
-                                  Find(Of DataGridView)(edit.Form, "DataGridViewBarcodes").Rows(0).Selected = True
-                              End Sub)
-            Click(edit.Form, "ButtonRemoveBarcode")
+            ' Removing the barcode and then cancelling leaves the activity's list as it was. The dialog
+            ' runs on the list's thread, as the list runs it.
+            Dim returned = list.BeginInvoke(Function() New FormActivityAlter().ShowDialog(stored, False))
+            Dim edit = WaitFor(Of FormActivityAlter)()
+            OnForm(edit, Sub()
+                             Find(Of TabControl)(edit, "TabControlBlePonts").SelectedTab = Find(Of Button)(edit, "ButtonRemoveBarcode").Parent
+                             Find(Of DataGridView)(edit, "DataGridViewBarcodes").Rows(0).Selected = True
+                         End Sub)
+            Click(edit, "ButtonRemoveBarcode")
             Assert.Equal("Removed successfully.", CloseMessageBox())
-            Click(edit.Form, "ButtonCancel")
-            Assert.Null(edit.Result())
+            Click(edit, "ButtonCancel")
+            Assert.Null(list.EndInvoke(returned))
             Assert.Equal({barcode.GUID}, stored.Barcodes.Select(Function(b) b.GUID))
             XmlObject(Of clsActivity).Delete(stored)
         Finally

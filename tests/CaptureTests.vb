@@ -55,8 +55,8 @@ Public Class CaptureTests
         ClickLater(_main, _main.ToolStripButtonStartCapture)
         pWhileLoading?.Invoke()
         Dim capture = WaitFor(Of FormInput)()
-        ' Load binds the grid after it has opened the channels.
-        ReadUntil(capture, Function() Find(Of DataGridView)(capture, "DataGridView1").DataSource, Function(x) x IsNot Nothing)
+        ' Load ends by starting Timer1, after it has opened the channels and set "Max. time diff".
+        ReadUntil(capture, Function() capture.Timer1.Enabled, Function(x) x)
         Return capture
     End Function
 
@@ -353,8 +353,8 @@ Public Class CaptureTests
         ' Posted through the main window, on the same thread: Mono can lose a call posted to a window just shown.
         _main.BeginInvoke(Sub() Find(Of Button)(developer, "ButtonTestInput").PerformClick())
         Dim test = WaitFor(Of FormProcessInput)()
-        ' Load ends by starting Timer2; before that it would reset "Max. time diff".
-        ReadUntil(test, Function() test.Timer2.Enabled, Function(x) x)
+        ' Load ends by starting Timer1; before that it would reset "Max. time diff".
+        ReadUntil(test, Function() test.Timer1.Enabled, Function(x) x)
         For Each scan In {"4711", "9123"}
             ScanByKeyboard(test, scan)
         Next

@@ -265,6 +265,8 @@ Public Class CoreTests
             Dim main = StartMain()
             ClickLater(main, main.ToolStripButtonStartCapture)
             Dim capture = WaitFor(Of FormInput)()
+            ' Load ends by starting Timer1; before that it would reset "Max. time diff".
+            ReadUntil(capture, Function() capture.Timer1.Enabled, Function(x) x)
             OnForm(capture, Sub()
                                 capture.TextBoxTime.Text = "777"
                                 capture.CheckBoxAutoFocus.Checked = True
