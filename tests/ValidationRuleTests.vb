@@ -115,13 +115,14 @@ Public Class ValidationRuleTests
     <Fact>
     Public Sub SelectConversionReturnsTheChosenToken()
         Dim conversion As frmSelectConversion = Nothing
-        Dim dialog As New Dialog(Of frmSelectConversion)(Function()
-                                                              conversion = New frmSelectConversion
-                                                              Using conversion
-                                                                  conversion.ShowDialog(0, 0)
-                                                              End Using
-                                                              Return Nothing
-                                                          End Function)
+        Dim open = Function() New Dialog(Of frmSelectConversion)(Function()
+                                                                      conversion = New frmSelectConversion
+                                                                      Using conversion
+                                                                          conversion.ShowDialog(0, 0)
+                                                                      End Using
+                                                                      Return Nothing
+                                                                  End Function)
+        Dim dialog = open()
         SetText(dialog.Form, "txtRegEx", "[0-9]+")
         SetText(dialog.Form, "txtRegExN", "3")
         Click(dialog.Form, "btnRegExN")
@@ -129,13 +130,7 @@ Public Class ValidationRuleTests
         Assert.Equal({"%SCAN:REGEX:2%", "[0-9]+"}, {conversion.contype, conversion.regextxt})
 
         ' A match number box without a number starts again at the first match.
-        Dim again As New Dialog(Of frmSelectConversion)(Function()
-                                                            conversion = New frmSelectConversion
-                                                            Using conversion
-                                                                conversion.ShowDialog(0, 0)
-                                                            End Using
-                                                            Return Nothing
-                                                        End Function)
+        Dim again = open()
         SetText(again.Form, "txtRegExN", "")
         Click(again.Form, "btnRegExN")
         Assert.Equal("First Match number = 1", CloseMessageBox())
