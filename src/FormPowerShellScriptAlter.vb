@@ -286,8 +286,8 @@ Public Class FormPowerShellScriptAlter
         RefreshItems()
         If Not String.IsNullOrEmpty(RichTextBoxPathToPowerShellScript.Text) Then
             Try
-                ' The file contents are appended to whatever the script box already holds; they do
-                ' not replace it.
+                ' The chosen file's contents replace whatever the script box held.
+                RichTextBoxPowerShellScript.Text = String.Empty
                 For Each Line In System.IO.File.ReadAllLines(RichTextBoxPathToPowerShellScript.Text)
                     RichTextBoxPowerShellScript.Text &= Line.ToString() & Environment.NewLine
                 Next

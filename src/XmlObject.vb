@@ -138,13 +138,15 @@ Public MustInherit Class XmlObject(Of T)
     End Function
 
     ''' <summary>
-    ''' Each object is saved on its own, so one failed save does not stop the rest.
+    ''' Each object is saved on its own, so one failed save does not stop the rest; the result is
+    ''' True only when every save succeeded.
     ''' </summary>
     Public Shared Function SaveMultiple(pObjects As List(Of T)) As Boolean
+        Dim allSaved As Boolean = True
         For i = 0 To pObjects.Count - 1
-            XmlObject(Of T).Save(pObjects.Item(i))
+            If Not XmlObject(Of T).Save(pObjects.Item(i)) Then allSaved = False
         Next
-        Return True
+        Return allSaved
     End Function
 
     ''' <summary>

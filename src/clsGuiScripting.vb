@@ -454,12 +454,15 @@ Public Class clsGuiScripting
             Dim value As String
             If add.Length > 1 Then
                 value = add(1).Replace("""", "").Trim
+                ' An assignment keeps no parameters, so Execute sets the property even to an empty
+                ' value, as in `.text = ""`, which clears the field.
+                param = New String() {}
             Else
                 value = String.Empty
             End If
             ' Only lines without a value are split on a space into a method and comma-separated
-            ' parameters, without their quotes as for values. A method without a space keeps Param
-            ' as a single empty string.
+            ' parameters, without their quotes as for values. A method call without a space keeps
+            ' Param as a single empty string.
             If String.IsNullOrEmpty(value) Then
                 Dim par() As String = method.Split(" ")
                 If par.Count > 1 Then
@@ -616,7 +619,7 @@ Public Class clsGuiScripting
                 End With
                 lastElement = Left(pScript.ScriptCommands(j).Identifier, 6)
 
-                If Not String.IsNullOrWhiteSpace(pScript.ScriptCommands(j).Value) Then
+                If Not String.IsNullOrWhiteSpace(pScript.ScriptCommands(j).Value) OrElse pScript.ScriptCommands(j).Param.Length = 0 Then
                     ' The property is set to the value after placeholder substitution, using the
                     ' command's Offset and Length.
                     CallByName(cElement, pScript.ScriptCommands(j).Method, CallType.Set, InsertDynamicValue2(pValue, pScript.ScriptCommands(j).Value, pScript.ScriptCommands(j).Offset, pScript.ScriptCommands(j).Length, parameters))

@@ -132,7 +132,8 @@ Public Class SapTests
             "session.findById(""wnd[0]/usr/ctxtRMMG1-MATNR"").text = ""%VALUE%""",
             "session.findById(""wnd[0]/usr/ctxtRMMG1-MATNR"").caretPosition = 4",
             "session.findById(""wnd[0]/usr/cntlTREE/shellcont/shell"").doubleClickNode ""%VALUE%""",
-            "session.findById(""wnd[0]/usr/txtNOTE"").text = ""A=B""", ""})))
+            "session.findById(""wnd[0]/usr/txtNOTE"").text = ""A=B""",
+            "session.findById(""wnd[0]/usr/txtNOTE"").text = """"", ""})))
         Dim scripting As New clsGuiScripting With {.TimeOut = 1}
         scripting.InterpretFile(recording, 0)
         IO.File.Delete(recording)
@@ -151,6 +152,7 @@ Public Class SapTests
         Assert.Contains("/app/con[0]/ses[0]/wnd[0]/usr/ctxtRMMG1-MATNR.text = ""B2""", output)
         Assert.Contains("shell.doubleClickNode ""B2""", output)
         Assert.Contains("txtNOTE.text = ""A=B""", output)
+        Assert.Contains("txtNOTE.text = """"", output)
         Assert.DoesNotContain("INACTIVE", output)
         Assert.Equal("%VALUE%", scripting.Scripts(0).ScriptCommands(1).Param(0))
         Assert.Equal({"Material displayed", "M3:S800"}, {reports(0).CustomErrorMessage, reports(0).ErrorCode})

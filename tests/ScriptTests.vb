@@ -99,19 +99,34 @@ Public Class ScriptTests
             Assert.Equal("'new'", File.ReadAllText(ps1).Trim())
             Assert.Equal("Edited", XmlObject(Of clsScript).Load(script.GUID).PowerShellScriptName)
 
+            ' Types a file name into Mono's file dialog and presses its Open or Save button.
+            Dim chooseFile = Sub(pFileName As String)
+                                 Dim fileForm As Form = Nothing
+                                 WaitUntil(Function()
+                                               fileForm = OpenForms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+                                               Return fileForm IsNot Nothing
+                                           End Function)
+                                 Dim fileDialog = fileForm.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fileForm)
+                                 Dim dialogControl = Function(pName As String) DirectCast(GetType(FileDialog).GetField(pName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fileDialog), Control)
+                                 OnForm(fileForm, Sub() dialogControl("fileNameComboBox").Text = pFileName)
+                                 fileForm.BeginInvoke(Sub() DirectCast(dialogControl("openSaveButton"), Button).PerformClick())
+                             End Sub
+
+            ' Browsing to another file shows that file's script in place of the one loaded.
+            Dim other = Path.Combine(TempFolder(), "other.ps1")
+            File.WriteAllText(other, "'other'")
+            editor = StartAndWaitFor(Of FormPowerShellScriptAlter)(Sub() returned = New FormPowerShellScriptAlter().ShowDialog(script, False, Nothing))
+            Click(editor, "ButtonPathToPowerShellScript")
+            chooseFile(other)
+            Assert.Equal("'other'", ReadUntil(editor, Function() Find(Of RichTextBox)(editor, "RichTextBoxPowerShellScript").Text.Trim(), Function(x) x <> "'new'"))
+            Click(editor, "ButtonCancel")
+            WaitClosed(editor)
+
             ' Save As to a place that cannot be written is reported, and the script keeps its file.
             returned = Nothing
             editor = StartAndWaitFor(Of FormPowerShellScriptAlter)(Sub() returned = New FormPowerShellScriptAlter().ShowDialog(script, False, Nothing))
             Click(editor, "ButtonSaveAs")
-            Dim saveAs As Form = Nothing
-            WaitUntil(Function()
-                          saveAs = OpenForms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
-                          Return saveAs IsNot Nothing
-                      End Function)
-            Dim fileDialog = saveAs.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(saveAs)
-            Dim dialogControl = Function(pName As String) DirectCast(GetType(FileDialog).GetField(pName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fileDialog), Control)
-            OnForm(saveAs, Sub() dialogControl("fileNameComboBox").Text = "/proc/ScanTX-test.ps1")
-            saveAs.BeginInvoke(Sub() DirectCast(dialogControl("openSaveButton"), Button).PerformClick())
+            chooseFile("/proc/ScanTX-test.ps1")
             Assert.Contains("/proc/ScanTX-test.ps1", CloseMessageBox())
             WaitUntil(Function() returned IsNot Nothing, 10)
             Assert.Equal(ps1, returned?.PathToPowerShellScript)
