@@ -351,7 +351,7 @@ Public Class FormInput
 
     Private Sub ButtonClean_Click(sender As Object, e As EventArgs) Handles ButtonClean.Click
         If Not IsNothing(SapInfoList) Then
-            SapInfoList.Clear()
+            SapInfoList = New List(Of SapInfos)
         End If
         ListBoxMessages.Items.Clear()
         TextBoxInput.Clear()
@@ -566,7 +566,7 @@ Public Class FormInput
                         'clear previous sapinfolist buffer
                         If Not IsNothing(ParameterFix) Then
                             If SapInfo.ScreenNumber = ParameterFix.ParameterDynpro And SapInfo.Program = ParameterFix.ParameterProgram Then
-                                SapInfoList.Clear()
+                                SapInfoList = New List(Of SapInfos)
                             End If
                         End If
                         If IsNothing(rptObject) Then
@@ -591,16 +591,17 @@ Public Class FormInput
                         Dim booAddSapInfo = False
                         For i As Integer = 0 To SapInfoList.Count - 1
                             If SapInfoList(i).MessageType = SapInfo.MessageType And (SapInfoList(i).Program = SapInfo.Program And SapInfoList(i).ScreenNumber = SapInfo.ScreenNumber) Then
-                                SapInfoList(i).ParameterList.Clear()
-                                For Each item1 As clsParameter In SapInfo.ParameterList
-                                    SapInfoList(i).ParameterList.Add(item1)
-                                Next
+                                ' The history is never changed in place but replaced by a new
+                                ' list, so a scan reading it on another thread is not disturbed.
+                                Dim history As New List(Of SapInfos)(SapInfoList)
+                                history(i) = SapInfo
+                                SapInfoList = history
 
                                 booAddSapInfo = True
                             End If
                         Next
                         If Not booAddSapInfo Then
-                            SapInfoList.Add(SapInfo)
+                            SapInfoList = New List(Of SapInfos)(SapInfoList) From {SapInfo}
                         End If
 
                         For Each Scanner In Me._scanners
@@ -628,12 +629,14 @@ Public Class FormInput
                                                     End If
                                                     Dim lParameters = _parameters.FindAll(Function(x) x.ParameterDynpro <> lTrigger.TriggerDynpro Or x.ParameterProgram <> lTrigger.TriggerProgram)
                                                     If Not IsNothing(lParameters) Then
+                                                        ' A screen seen twice in the history sets the value again
+                                                        ' instead of adding it twice.
                                                         For Each lSapInfo In SapInfoList
                                                             For Each lParameter In lParameters
                                                                 If lParameter.ParameterDynpro = lSapInfo.ScreenNumber AndAlso lParameter.ParameterProgram = lSapInfo.Program Then
                                                                     For Each lParameter1 In lSapInfo.ParameterList
                                                                         If lParameter1.ParameterName = lParameter.ParameterName Then
-                                                                            args.Add(lParameter.ParameterName, lParameter1.ParameterValue)
+                                                                            args(lParameter.ParameterName) = lParameter1.ParameterValue
                                                                             Exit For
                                                                         End If
                                                                     Next
@@ -664,11 +667,11 @@ Public Class FormInput
                         End If
 
                     Next
-                    SapInfoList.Add(SapInfo)
+                    SapInfoList = New List(Of SapInfos)(SapInfoList) From {SapInfo}
                 End If
             Catch ex As Exception
             End Try
-        Loop
+        Loop Until Me.BackgroundWorkerWindowChanged.CancellationPending
     End Sub
 
     Private Function KANN_RAUS_InsertDynamicValue(pSourceValue As String, pValueToChange As String, Optional pOffset As Integer = 0, Optional pLength As Integer = 0) As String
@@ -1126,7 +1129,7 @@ Public Class FormInput
         WebServer.ReceiveParameter = e.Barcode
         Try
             If Me.CheckBoxPipeToKeyboard.Checked Then
-                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(e.Barcode))
+                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(Regex.Replace(e.Barcode, "[+^%~(){}\[\]]", "{$0}")))
                 SetAndSendParameters("OK", socket)
             Else
                 Me.Invoke(Sub()
@@ -1353,7 +1356,7 @@ Public Class FormInput
 
         Try
             If Me.CheckBoxPipeToKeyboard.Checked Then
-                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(codeValue))
+                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(Regex.Replace(codeValue, "[+^%~(){}\[\]]", "{$0}")))
             Else
 
                 If Me.ListBoxMessages.InvokeRequired Then
@@ -1449,7 +1452,7 @@ Public Class FormInput
 
         Try
             If Me.CheckBoxPipeToKeyboard.Checked Then
-                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(codeValue))
+                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(Regex.Replace(codeValue, "[+^%~(){}\[\]]", "{$0}")))
                 If scannerPort.RS232Setting.hAckEnabled Then
                     sp.Write(scannerPort.RS232Setting.hAckValid, 0, scannerPort.RS232Setting.hAckValid.Length)
                 End If
@@ -1524,9 +1527,11 @@ Public Class FormInput
             For Each pPair As clsActivity In pPairList.Activities
                 For Each pXBlePoint As clsBlePoint In pPair.Blepoints
                     'check if the other beacons are as defined. This is unnecesary, if the blepoint is only a single beacon
-                    pBeaconsList.RemoveAll(Function(x) x.Distance >= pXBlePoint.Distance)
-                    If pBeaconsList.Any AndAlso pXBlePoint.Beacons.Any AndAlso _
-                     IsBeaconListFit(pBeaconsList, pXBlePoint.Beacons) AndAlso _
+                    ' Each point checks its own copy of the nearer beacons, so one point's distance
+                    ' does not prune the list for the next.
+                    Dim nearBeacons = pBeaconsList.FindAll(Function(x) x.Distance < pXBlePoint.Distance)
+                    If nearBeacons.Any AndAlso pXBlePoint.Beacons.Any AndAlso _
+                     IsBeaconListFit(nearBeacons, pXBlePoint.Beacons) AndAlso _
                      IsPeriodOfTimeOver(pPair.GUID, pXBlePoint) Then
                         If Not Lizenz.Licensed Then
                             _bleCounter += 1

@@ -246,7 +246,7 @@ Public Class FormProcessInput
         'This thread is checking in increments of 50ms (for responsiveness) for a change in SAP, in the case a change is found it will check all scanners/activities/triggers to check if the conditions have been met.
         'If the condition is met the corresponding PowerShell script will be executed.
         Dim oldSapInfo As Object = Nothing
-        ' SapInfoList is created only here, so it stays Nothing whenever this worker is not
+        ' SapInfoList is first created here, so it stays Nothing whenever this worker is not
         ' started. Every reader checks for Nothing first.
         SapInfoList = New List(Of FormInput.SapInfos)
         SapInfoList.Clear()
@@ -275,7 +275,7 @@ Public Class FormProcessInput
                             ' Reaching the screen that holds the FIX: field wipes the history, so
                             ' values from earlier screens are not carried into this run.
                             If sapStateInfo.ScreenNumber = parameterFix.ParameterDynpro And sapStateInfo.Program = parameterFix.ParameterProgram Then
-                                SapInfoList.Clear()
+                                SapInfoList = New List(Of FormInput.SapInfos)
                             End If
                         End If
 
@@ -304,8 +304,9 @@ Public Class FormProcessInput
                         Next
 
                         ' Added before the trigger checks, so LastOrDefault below is this very
-                        ' screen.
-                        SapInfoList.Add(sapStateInfo)
+                        ' screen. The history is never changed in place but replaced by a new list,
+                        ' so a scan reading it on another thread is not disturbed.
+                        SapInfoList = New List(Of FormInput.SapInfos)(SapInfoList) From {sapStateInfo}
 
                         '--- From here the code cycles through all added PowerShell scripts and adjusts it, so it fits the active transaction  ---
 
@@ -357,13 +358,15 @@ Public Class FormProcessInput
                                                 Dim parameterNeeded = _parameters.FindAll(Function(x) x.ParameterDynpro <> trigger.TriggerDynpro Or x.ParameterProgram <> trigger.TriggerProgram)
                                                 If Not IsNothing(parameterNeeded) Then
                                                     'write from screens already visible
+                                                    ' A screen seen twice in the history sets the value again
+                                                    ' instead of adding it twice.
                                                     For Each oldsap In SapInfoList
                                                         For Each par In parameterNeeded
                                                             If par.ParameterDynpro = oldsap.ScreenNumber AndAlso par.ParameterProgram = oldsap.Program Then
                                                                 'write from scripts not extracted
                                                                 For Each parameter In oldsap.ParameterList
                                                                     If parameter.ParameterName = par.ParameterName Then
-                                                                        prepareHash.Add(par.ParameterName, parameter.ParameterValue)
+                                                                        prepareHash(par.ParameterName) = parameter.ParameterValue
                                                                         Exit For
                                                                     End If
                                                                 Next
@@ -392,7 +395,7 @@ Public Class FormProcessInput
                 Next
             Catch ex As Exception
             End Try
-        Loop
+        Loop Until BackgroundWorkerWindowChanged.CancellationPending
     End Sub
 
 
@@ -540,7 +543,7 @@ Public Class FormProcessInput
 
     Private Sub ButtonClean_Click(sender As Object, e As EventArgs) Handles ButtonClean.Click
         If Not IsNothing(SapInfoList) Then
-            SapInfoList.Clear()
+            SapInfoList = New List(Of FormInput.SapInfos)
         End If
         ListBox1.Items.Clear()
         TextBoxInput.Clear()
@@ -630,8 +633,10 @@ Public Class FormProcessInput
             'Send each character individually. This is ProcessInput behaviour without processing the input.
             If CheckBoxPipeToKeyboard.Checked = True Then
                 ' SendKeys needs the UI thread. SendWait returns once the keys are processed, and
-                ' then the positive acknowledgement goes back to the scanner.
-                Invoke(CType(Sub() SendKeys.SendWait(s), Action))
+                ' then the positive acknowledgement goes back to the scanner. Characters that
+                ' SendKeys reads as keys or groups (+ ^ % ~ ( ) { } [ ]) go in braces, so they are
+                ' typed as they came.
+                Invoke(CType(Sub() SendKeys.SendWait(System.Text.RegularExpressions.Regex.Replace(s, "[+^%~(){}\[\]]", "{$0}")), Action))
                 If scannerSetting.RS232Setting.hAckEnabled Then
                     port.Write(scannerSetting.RS232Setting.hAckValid, 0, scannerSetting.RS232Setting.hAckValid.Length)
                 End If
@@ -674,6 +679,8 @@ Public Class FormProcessInput
                                     Dim parameterNeeded = _parameters.FindAll(Function(x) x.ParameterDynpro <> SapInfoList.LastOrDefault.ScreenNumber Or x.ParameterProgram <> SapInfoList.LastOrDefault.Program)
                                     If Not IsNothing(parameterNeeded) Then
                                         'search sapStateInfo.ParameterList for screenNumber
+                                        ' A screen seen twice in the history sets the value again
+                                        ' instead of adding it twice.
                                         For Each oldsap In SapInfoList
                                             For Each par In parameterNeeded
                                                 If par.ParameterDynpro = oldsap.ScreenNumber AndAlso par.ParameterProgram = oldsap.Program Then
@@ -681,7 +688,7 @@ Public Class FormProcessInput
                                                     For Each parameter In oldsap.ParameterList
                                                         If parameter.ParameterName = par.ParameterName Then
                                                             'clean parameters and throw parameters for other scripts away
-                                                            prepareHash.Add(par.ParameterName, parameter.ParameterValue)
+                                                            prepareHash(par.ParameterName) = parameter.ParameterValue
                                                             Exit For
                                                         End If
                                                     Next
@@ -782,14 +789,14 @@ Public Class FormProcessInput
         For Each scanner In filteredScanners
             For Each _activity In scanner.Activities
                 For Each _blepoint In _activity.Blepoints
-                    ' Removes from the caller's list in place, so the pruning adds up across
-                    ' blepoints. With beacons at 1.0, 2.5 and 4.0 and thresholds of 3 then 2, the
-                    ' first pass drops 4.0 and the second drops 2.5. A beacon exactly at the
-                    ' threshold is removed too.
-                    pBeaconsList.RemoveAll(Function(x) x.Distance >= _blepoint.Distance)
+                    ' Each blepoint keeps its own copy of the beacons nearer than its distance, so
+                    ' one blepoint's threshold does not prune the list for the next. With beacons
+                    ' at 1.0, 2.5 and 4.0, a threshold of 3 keeps 1.0 and 2.5. A beacon exactly at
+                    ' the threshold is left out too.
+                    Dim nearBeacons = pBeaconsList.FindAll(Function(x) x.Distance < _blepoint.Distance)
 
                     'Wenn im Vorhandenen der Beacons der Punkt vorhanden ist und der Zeitpunkt eingehalten wurde, dann soll die powershell laufen.
-                    If (pBeaconsList.Any AndAlso _blepoint.Beacons.Any) AndAlso (IsBeaconListFit(pBeaconsList, _blepoint.Beacons) AndAlso IsPeriodOfTimeOver(_activity.GUID, _blepoint)) Then
+                    If (nearBeacons.Any AndAlso _blepoint.Beacons.Any) AndAlso (IsBeaconListFit(nearBeacons, _blepoint.Beacons) AndAlso IsPeriodOfTimeOver(_activity.GUID, _blepoint)) Then
                         ' One licence unit is used per triggered blepoint, however many scripts it
                         ' has.
                         If Not Lizenz.Licensed Then

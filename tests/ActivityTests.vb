@@ -126,13 +126,28 @@ Public Class ActivityTests
 
     ''' <summary>
     ''' The capture window's SAP GUI poller runs a trigger's script when screen, program and
-    ''' status-bar type match, once each time SAP GUI comes to that state.
+    ''' status-bar type match, once each time SAP GUI comes to that state, and stops when the window
+    ''' closes. A value read on another screen reaches the script, also when that screen stands
+    ''' twice in the history.
     ''' </summary>
     <Fact>
     Public Sub CapturePollerRunsTriggerScriptOncePerMatchingState()
+        PollerRunsTriggerScriptOncePerMatchingState(Of FormInput)()
+    End Sub
+
+    ''' <summary>
+    ''' The test input window's poller does the same.
+    ''' </summary>
+    <Fact>
+    Public Sub TestInputPollerRunsTriggerScriptOncePerMatchingState()
+        PollerRunsTriggerScriptOncePerMatchingState(Of FormProcessInput)()
+    End Sub
+
+    Private Sub PollerRunsTriggerScriptOncePerMatchingState(Of TWindow As {Form, New})()
         Dim folder = TempFolder()
         Dim ps1 = IO.Path.Combine(folder, "trigger.ps1")
-        IO.File.WriteAllText(ps1, "param([string]$PathToOutputFile)" & vbLf & "Add-Content -LiteralPath $PathToOutputFile -Value ran")
+        IO.File.WriteAllText(ps1, "param([string]$PathToOutputFile, [string]$NOTE)" & vbLf & "Add-Content -LiteralPath $PathToOutputFile -Value ran:$NOTE")
+        Dim note As New clsParameter With {.ParameterName = "NOTE", .ParameterProgram = "SAPMV45A", .ParameterDynpro = "200", .Field = "wnd[0]/usr/txtNOTE"}
         Dim script As New clsScript With {.PowerShellScriptName = "Poller test script", .PathToPowerShellScript = ps1, .PathToOutputFile = IO.Path.Combine(folder, "runs.txt")}
         Dim trigger As New clsTrigger With {.TriggerName = "Poller test trigger", .TriggerDynpro = "100", .TriggerProgram = "SAPMV45A", .TriggerType = clsTrigger.TriggerTypes.Error_}
         trigger.PowershellScripts.Add(script)
@@ -144,23 +159,34 @@ Public Class ActivityTests
         XmlObject(Of clsTrigger).Save(trigger)
         XmlObject(Of clsActivity).Save(activity)
         XmlObject(Of clsScanner).Save(scanner)
+        XmlObject(Of clsParameter).Save(note)
         SapStandIn.Command("reset")
         SapStandIn.Command("screen SAPMV45A 100")
         SapStandIn.Command("sbar E V1 001 Order blocked")
         Dim runs = Function() If(IO.File.Exists(script.PathToOutputFile), IO.File.ReadAllLines(script.PathToOutputFile).Length, 0)
         Try
-            Dim capture = StartAndWaitFor(Of FormInput)(Sub() Call New FormInput().ShowDialog())
+            Dim capture = StartAndWaitFor(Of TWindow)(Sub() Call New TWindow().ShowDialog())
             WaitUntil(Function() runs() > 0)
             Thread.Sleep(3000)
             Assert.Equal(1, runs())
             SapStandIn.Command("screen SAPMV45A 200")
+            SapStandIn.Command("focus wnd[0]/usr/txtNOTE 4711")
             Thread.Sleep(1000)
+            SapStandIn.Command("sbar S V1 002 Saved")
+            Thread.Sleep(1000)
+            SapStandIn.Command("sbar E V1 001 Order blocked")
             SapStandIn.Command("screen SAPMV45A 100")
             WaitUntil(Function() runs() > 1)
             CloseForm(capture)
-            Assert.Equal(2, runs())
+            ' Once the window is closed, coming to that state again runs nothing.
+            SapStandIn.Command("screen SAPMV45A 200")
+            Thread.Sleep(1000)
+            SapStandIn.Command("screen SAPMV45A 100")
+            Thread.Sleep(2000)
+            Assert.Equal({"ran:", "ran:4711"}, IO.File.ReadAllLines(script.PathToOutputFile))
         Finally
             SapStandIn.Command("reset")
+            XmlObject(Of clsParameter).Delete(note)
             XmlObject(Of clsScanner).Delete(scanner)
             XmlObject(Of clsActivity).Delete(activity)
             XmlObject(Of clsTrigger).Delete(trigger)

@@ -113,7 +113,8 @@ Public Class BleTests
 
     ''' <summary>
     ''' The capture window, opened as Start Capture opens it, runs a BLE point of a BLE scanner's
-    ''' activity when its whitelisted beacon comes nearer than the point's distance, once per period.
+    ''' activity when its whitelisted beacon comes nearer than the point's distance, once per period,
+    ''' also when an earlier point of the activity has a shorter distance.
     ''' Under the test licence each run is counted.
     ''' </summary>
     <Fact>
@@ -123,14 +124,17 @@ Public Class BleTests
         Dim point As New clsBlePoint With {.BlePointName = "Capture test point", .Distance = 3, .PeriodOfTime = 60}
         point.Beacons.Add(beacon)
         point.PowershellScripts.Add(script)
+        Dim nearPoint As New clsBlePoint With {.BlePointName = "Capture test near point", .Distance = 1, .PeriodOfTime = 60}
+        nearPoint.Beacons.Add(beacon)
         Dim activity As New clsActivity With {.ActivityName = "Capture test activity"}
-        activity.Blepoints.Add(point)
+        activity.Blepoints.AddRange({nearPoint, point})
         Dim scanner As New clsScanner With {.ScannerName = "Capture test scanner", .ScannerType = clsScanner.ScannerTypes.BLE, .Active = True,
                                             .Activities = New List(Of clsActivity) From {activity}}
         scanner.BLESetting.ClearTime = 1
         XmlObject(Of clsBeacon).Save(beacon)
         XmlObject(Of clsScript).Save(script)
         XmlObject(Of clsBlePoint).Save(point)
+        XmlObject(Of clsBlePoint).Save(nearPoint)
         XmlObject(Of clsActivity).Save(activity)
         XmlObject(Of clsScanner).Save(scanner)
         Dim capture = StartAndWaitFor(Of FormInput)(Sub() Call New FormInput().ShowDialog())
@@ -140,9 +144,10 @@ Public Class BleTests
             Feed(-72, IBeacon(2))
             Thread.Sleep(1500)
             Assert.Equal(0, runs())
-            Feed(-50, IBeacon(2))
+            ' About 2 m: inside the point's 3 m, outside the near point's 1 m.
+            Feed(-65, IBeacon(2))
             Assert.Equal(1, ReadUntil(capture, runs, Function(n) n > 0, 10))
-            Feed(-50, IBeacon(2))
+            Feed(-65, IBeacon(2))
             Thread.Sleep(700)
             Assert.Equal(1, runs())
         Finally
@@ -150,6 +155,7 @@ Public Class BleTests
             XmlObject(Of clsScanner).Delete(scanner)
             XmlObject(Of clsActivity).Delete(activity)
             XmlObject(Of clsBlePoint).Delete(point)
+            XmlObject(Of clsBlePoint).Delete(nearPoint)
             XmlObject(Of clsScript).Delete(script)
             XmlObject(Of clsBeacon).Delete(beacon)
         End Try
