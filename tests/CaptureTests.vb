@@ -305,7 +305,14 @@ Public Class CaptureTests
         Dim link = Find(Of LinkLabel)(dialog.Form, "LinkLabelTestActionHelp")
         For i = 1 To 2
             RaiseLater(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
-            CloseForm(WaitFor(Of FormZebraScannerActionHelp)())
+            Dim help = WaitFor(Of FormZebraScannerActionHelp)()
+            ' Mono can drop a Close that comes while Show still waits for the window to appear, so
+            ' it is closed until it is gone.
+            WaitUntil(Function()
+                          If help.IsHandleCreated Then CloseForm(help)
+                          Return Not help.IsHandleCreated
+                      End Function)
+            Assert.False(help.IsHandleCreated)
         Next
         CloseForm(dialog.Form)
         Assert.Null(dialog.Result())
