@@ -1129,7 +1129,7 @@ Public Class FormInput
         WebServer.ReceiveParameter = e.Barcode
         Try
             If Me.CheckBoxPipeToKeyboard.Checked Then
-                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(Regex.Replace(e.Barcode, "[+^%~(){}\[\]]", "{$0}")))
+                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(SendKeysLiteral(e.Barcode)))
                 SetAndSendParameters("OK", socket)
             Else
                 Me.Invoke(Sub()
@@ -1356,7 +1356,7 @@ Public Class FormInput
 
         Try
             If Me.CheckBoxPipeToKeyboard.Checked Then
-                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(Regex.Replace(codeValue, "[+^%~(){}\[\]]", "{$0}")))
+                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(SendKeysLiteral(codeValue)))
             Else
 
                 If Me.ListBoxMessages.InvokeRequired Then
@@ -1452,7 +1452,7 @@ Public Class FormInput
 
         Try
             If Me.CheckBoxPipeToKeyboard.Checked Then
-                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(Regex.Replace(codeValue, "[+^%~(){}\[\]]", "{$0}")))
+                Me.Invoke(Sub() System.Windows.Forms.SendKeys.SendWait(SendKeysLiteral(codeValue)))
                 If scannerPort.RS232Setting.hAckEnabled Then
                     sp.Write(scannerPort.RS232Setting.hAckValid, 0, scannerPort.RS232Setting.hAckValid.Length)
                 End If

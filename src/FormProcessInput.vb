@@ -633,10 +633,8 @@ Public Class FormProcessInput
             'Send each character individually. This is ProcessInput behaviour without processing the input.
             If CheckBoxPipeToKeyboard.Checked = True Then
                 ' SendKeys needs the UI thread. SendWait returns once the keys are processed, and
-                ' then the positive acknowledgement goes back to the scanner. Characters that
-                ' SendKeys reads as keys or groups (+ ^ % ~ ( ) { } [ ]) go in braces, so they are
-                ' typed as they came.
-                Invoke(CType(Sub() SendKeys.SendWait(System.Text.RegularExpressions.Regex.Replace(s, "[+^%~(){}\[\]]", "{$0}")), Action))
+                ' then the positive acknowledgement goes back to the scanner.
+                Invoke(CType(Sub() SendKeys.SendWait(SendKeysLiteral(s)), Action))
                 If scannerSetting.RS232Setting.hAckEnabled Then
                     port.Write(scannerSetting.RS232Setting.hAckValid, 0, scannerSetting.RS232Setting.hAckValid.Length)
                 End If

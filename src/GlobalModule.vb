@@ -250,6 +250,14 @@ Module GlobalModule
     Public StateDictionary = New Dictionary(Of Integer, String) From {{0, "None"}, {1, "Set"}, {2, "Get"}, {3, "Click"}, {4, "Enter"}, {5, "Submit"}, {6, "Go"}, {7, "Refresh"}, {8, "Pause"}, {9, "Stop"}, {10, "Equals"}}
 
 #Region "format string"
+    ''' <summary>
+    ''' Puts the characters SendKeys reads as keys or groups (+ ^ % ~ ( ) { } [ ]) in braces, so
+    ''' SendKeys types the text as it came: "A+b" gives "A{+}b".
+    ''' </summary>
+    Public Function SendKeysLiteral(pText As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(pText, "[+^%~(){}\[\]]", "{$0}")
+    End Function
+
     'alter Form Input parameter hadling
     Public Function InsertDynamicValue2(iValue As String, iToChange As String, Optional pOffset As Integer = 0, Optional pLength As Integer = -1, Optional parameters As List(Of clsParameter) = Nothing) As String
         Try
